@@ -228,7 +228,7 @@ Partial Public Class cntTraning
         freeSC.Alignment = StringAlignment.Center
         MemG.DrawImage(BakpicBmp, 0, 0, Me.Width, Me.Height)
         MemG.DrawImage(TraMenuBmp, TraMenuRect)
-        MemG.DrawImage(TramenuClassBMP, Me.Width / 2 - TramenuClassBMP.Width / 2, 91, TramenuClassBMP.Width, TramenuClassBMP.Height)
+        MemG.DrawImage(TramenuClassBMP, CInt(Me.Width / 2 - TramenuClassBMP.Width / 2), 91, TramenuClassBMP.Width, TramenuClassBMP.Height)
         ' Category 1 shows tiles 0 to 13 (14 tiles); any other value shows tiles 0 to 7 (8 tiles).
         If TraCategoryInt = 1 Then
             SizeYMax = 13

@@ -219,10 +219,10 @@ Partial Public Class cntTraning
             Select Case TraQaBox(0)
                 Case "○"
                     MaruBmp.MakeTransparent(Color.Yellow)
-                    myG1.DrawImage(MaruBmp, Me.Width / 2 - MaruBmp.Width / 2, Me.Height / 2 - MaruBmp.Height / 2, MaruBmp.Width, MaruBmp.Height)
+                    myG1.DrawImage(MaruBmp, CInt(Me.Width / 2 - MaruBmp.Width / 2), CInt(Me.Height / 2 - MaruBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
                 Case "×"
                     BatuBmp.MakeTransparent(Color.Yellow)
-                    myG1.DrawImage(BatuBmp, Me.Width / 2 - BatuBmp.Width / 2, Me.Height / 2 - BatuBmp.Height / 2, MaruBmp.Width, MaruBmp.Height)
+                    myG1.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), CInt(Me.Height / 2 - BatuBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
             End Select
         End If
 

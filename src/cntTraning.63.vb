@@ -422,13 +422,13 @@ Color.FromArgb(64, 64, 64))
             Select Case TraQaBox(0)
                 Case "○"
                     MaruBmp.MakeTransparent(Color.Yellow)
-                    GraMen.DrawImage(MaruBmp, Me.Width / 2 - MaruBmp.Width / 2, _
-                                 Me.Height / 2 - MaruBmp.Height / 2, _
+                    GraMen.DrawImage(MaruBmp, CInt(Me.Width / 2 - MaruBmp.Width / 2), _
+                                 CInt(Me.Height / 2 - MaruBmp.Height / 2), _
                                  MaruBmp.Width, MaruBmp.Height)
                 Case "×"
                     BatuBmp.MakeTransparent(Color.Yellow)
-                    GraMen.DrawImage(BatuBmp, Me.Width / 2 - BatuBmp.Width / 2, _
-                            Me.Height / 2 - BatuBmp.Height / 2, _
+                    GraMen.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), _
+                            CInt(Me.Height / 2 - BatuBmp.Height / 2), _
                             MaruBmp.Width, MaruBmp.Height)
 
             End Select

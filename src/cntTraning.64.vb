@@ -565,7 +565,7 @@ Partial Public Class cntTraning
 
         ' メニュー、問題を表示
         g.DrawImage(TraMenuBmp, TraMenuRect)
-        g.DrawImage(TramenuClassBMP, Me.Width / 2 - (TramenuClassBMP.Width / 2), 91, TramenuClassBMP.Width, TramenuClassBMP.Height)
+        g.DrawImage(TramenuClassBMP, CInt(Me.Width / 2 - (TramenuClassBMP.Width / 2)), 91, TramenuClassBMP.Width, TramenuClassBMP.Height)
 
 
         ' CategorySUU stays 0 for categories other than 1 to 5.

@@ -450,6 +450,10 @@ Partial Public Class cntTraning
     End Property
 
     '学習モード
+    ''' <summary>
+    ''' Shared, so one pending value serves every instance of this control. It is read and cleared
+    ''' by Timer2_Tick.
+    ''' </summary>
     Public Shared Property TraModeInstance() As String
         Get
             Return _TraModeInstance

@@ -127,7 +127,7 @@ Partial Public Class cntTraning
         e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
         ' PaintMenu must come after the bitmap copy, or the copy would paint over what it draws.
         ' The other screens keep the same order.
-        PaintMenu(e, TraIndexStr)
+        scrContentsBase.PaintMenu(e, TraIndexStr)
 
         Font13.Dispose()
         sf.Dispose()
@@ -250,7 +250,7 @@ Partial Public Class cntTraning
 
         e.Graphics.DrawImage(bmp, 0, 0, ClientRectangle, GraphicsUnit.Pixel)
         e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-        PaintMenu(e, TraIndexStr)
+        scrContentsBase.PaintMenu(e, TraIndexStr)
 
         Font13.Dispose()
         sf.Dispose()
@@ -303,7 +303,7 @@ Partial Public Class cntTraning
 
         e.Graphics.DrawImage(bmp, 0, 0, ClientRectangle, GraphicsUnit.Pixel)
         e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-        PaintMenu(e, TraIndexStr)
+        scrContentsBase.PaintMenu(e, TraIndexStr)
 
         bmp.Dispose()
         offg.Dispose()
@@ -506,7 +506,7 @@ Partial Public Class cntTraning
         Next
         g.DrawImage(bmp, 0, 0, ClientRectangle, GraphicsUnit.Pixel)
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-        PaintMenu(e, TraIndexStr)
+        scrContentsBase.PaintMenu(e, TraIndexStr)
 
         Font13.Dispose()
         sf2.Dispose()
@@ -572,7 +572,7 @@ Partial Public Class cntTraning
 
         g.DrawImage(bmp, 0, 0, ClientRectangle, GraphicsUnit.Pixel)
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-        PaintMenu(e, TraIndexStr)
+        scrContentsBase.PaintMenu(e, TraIndexStr)
 
         bmp.Dispose()
         offg.Dispose()

@@ -405,12 +405,6 @@ Partial Public Class cntTraning
     End Sub
 
     ''' <summary>
-    ''' Shared, so one pending value serves every instance of this control. It is read and cleared
-    ''' by Timer2_Tick.
-    ''' </summary>
-    Public Shared Property TraModeInstance As String
-
-    ''' <summary>
     ''' Polls the player state. An empty TraModeInstance means nothing is pending.
     ''' </summary>
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick

@@ -136,6 +136,27 @@ Partial Public Class cntTraning
     Dim Tra31subMarkBMP(13) As Bitmap
     Dim Tra31subStr(13) As String
     Dim Tra31sub2Str(13) As String
+    ''' <summary>
+    ''' Indexes on the 5-1 screen: Liste into Tra31ListRect (Liste1 is the header, 0), Mark into
+    ''' Tra31ListMarkRect, and Trad311 into Tra31subRect and Tra31subStr.
+    ''' </summary>
+    Enum Tra311
+        Liste1 = 0
+        Liste2 = 1
+        Liste3 = 2
+        Liste4 = 3
+        Liste5 = 4
+        Liste6 = 5
+        Mark1 = 0
+        Mark2 = 1
+        Mark3 = 2
+        Mark4 = 3
+        Mark5 = 4
+    End Enum
+    Enum Trad311
+        Kaisetu = 0
+        NoNaviBtn = 1
+    End Enum
     Dim TraTargetIconBaseBMP As Bitmap      'ターゲットアイコン共通　背景
     Dim TraTargetIconBaseRect As Rectangle      'ターゲットアイコン共通　背景
     Dim TraTargetIconBMP(7) As Bitmap       'ターゲットアイコン　７種類
@@ -192,6 +213,22 @@ Partial Public Class cntTraning
     Dim Tra33qcntBMP As Bitmap         　　'取り組んだ回数
     Dim TraQcntRect(3) As Rectangle        　　'問題文の台紙の位置
     Dim TraQcntBaseRect As Rectangle        　　'問題文の台紙の位置
+    ''' <summary>
+    ''' Indexes into Tra33QRect (answer buttons), Tra33HRect (their hit areas) and TraQcntRect.
+    ''' </summary>
+    Enum Tra332Q
+        TakuMoji1 = 0
+        TakuMoji2 = 1
+        TakuMoji3 = 2
+    End Enum
+    Enum Tra332H
+        Take1 = 0
+        Take2 = 1
+        Take3 = 2
+    End Enum
+    Enum Tra33Qcount
+        Base = 0
+    End Enum
     Dim Tra33qTaku As Integer       '問題文択数　＆　４択43
     Dim Tra33syutudaiMax As Integer     　　'2単語文章の出題数　
 
@@ -275,6 +312,20 @@ Partial Public Class cntTraning
     Dim Tra51LvMeterBMP As Bitmap      　　'Tra51
     Dim Tra51LvMeterRect As Rectangle     　　'Tra51
     Dim Tra51NowLvInt As Integer    '基礎　単語　文法　文章｛1,2,3,4｝
+    ''' <summary>
+    ''' The studyday key of the review test levels 1 to 5, as cntMenu and the 2-1 menu read it back
+    ''' (level 5 is 1, 4, -1, -1, -1).
+    ''' </summary>
+    Enum ContentsCode
+        Training = userDB.StudyItemGroup.Teiban
+    End Enum
+    Enum TrainingOrder
+        Category1 = userDB.StudyItemDetail_Teiban.Level1
+        Category2 = userDB.StudyItemDetail_Teiban.Level2
+        Category3 = userDB.StudyItemDetail_Teiban.Level3
+        Category4 = userDB.StudyItemDetail_Teiban.Level4
+        Category5 = userDB.StudyItemDetail_Teiban.Level5
+    End Enum
 
     Dim Tra52webRnkingBmp As Bitmap        'webランキング登録択
     Dim Tra52webRnkingRect As Rectangle
@@ -401,6 +452,7 @@ Partial Public Class cntTraning
     Dim edDate As DateTime 'ストップ時間
 
     Const cVolumeAddX As Integer = -5
+    Const DA0 As Integer = 0        '出題リストの先頭行
 
     Dim TraDialogTitle As String = "マイフォルダ登録"
     Dim TraDialogWebTitle As String = "webランキング登録"
@@ -457,6 +509,12 @@ Partial Public Class cntTraning
         ' This handles Me.Disposed, so it runs after Dispose has finished. gCurWMP is set to
         ' Nothing so it holds no value once this control is gone.
         gCurWMP = Nothing
+    End Sub
+    '***************************************************************************************************
+    'wait
+    '***************************************************************************************************
+    Private Sub wait(ByVal ms As Integer)
+        Threading.Thread.Sleep(ms)
     End Sub
 
 End Class

@@ -109,4 +109,37 @@ Public Class frmUser
         PopupClose()
     End Sub
 
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        PlaySound(".\kiTR\8SE\1click1.wav", SoundBuffer.Se1, False, -1)
+        Dim user As userDB.structUser = gUserDB.GetUser()
+
+        ' Without a name nothing is saved: cntLogin takes a learner without a name for an empty slot.
+        If tbUser.Text <> "" Then
+            '入力チェック
+            If cbEdYear.SelectedIndex < 0 OrElse cbEdMonth.SelectedIndex < 0 OrElse cbEdDay.SelectedIndex < 0 _
+                OrElse CInt(cbEdDay.Text) > Date.DaysInMonth(CInt(cbEdYear.Text), CInt(cbEdMonth.Text)) Then
+                MsgBox("終了日を正しく選択してください", MsgBoxStyle.OkOnly, "入力エラー")
+                Exit Sub
+            End If
+            ' Age may stay empty (stored as -1); otherwise it must be digits only.
+            If tbAge.Text Like "*[!0-9]*" Then
+                MsgBox("アラビア数字で半角数値を入力してください", MsgBoxStyle.OkOnly, "入力エラー")
+                Exit Sub
+            End If
+
+            user.name = tbUser.Text
+            user.endTra = New Date(CInt(cbEdYear.Text), CInt(cbEdMonth.Text), CInt(cbEdDay.Text))
+            user.nickname = tbNickName.Text
+            user.address = cbAddress.Text
+            If tbAge.Text = "" Then user.age = -1 Else user.age = CInt(tbAge.Text)
+            ' The id that cmnHttp sends to the ranking server is given once, when first saved.
+            If user.guid = "" Then user.guid = Guid.NewGuid().ToString()
+            gUserDB.SetUser(user)
+        End If
+
+        '結果通知
+        popupParam = PopupParamValue.Ok
+        PopupClose()
+    End Sub
+
 End Class

@@ -162,7 +162,7 @@ Public Class kitrDB
     ''' which need not be the program's folder.
     ''' </summary>
     Private conn As SQLiteConnection = _
-        New SQLiteConnection("Version=3;Data Source=db\kitr.db")
+        New SQLiteConnection("Version=3;Data Source=" & System.IO.Path.Combine("db", "kitr.db"))
 
     ''' <summary>
     ''' Every query below runs on this one connection, so Open must be called before the first Read,
@@ -354,6 +354,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -370,6 +371,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -455,6 +457,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -470,6 +473,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -575,6 +579,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -677,6 +682,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -751,6 +757,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -780,6 +787,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -818,6 +826,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -881,6 +890,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -921,6 +931,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 
@@ -984,6 +995,7 @@ skip:
         cmd = conn.CreateCommand
         cmd.CommandText = sql
         reader = cmd.ExecuteReader()
+        reader.Read()
         Return reader.Item(0)
     End Function
 

@@ -43,7 +43,9 @@ Public Class userDB
     ''' </summary>
     Public Enum StudyItemGroup
         Kiso
+        First = Kiso
         Teiban
+        KisoReviewTest = Teiban
         Visual
         Idiom
         Casual
@@ -99,6 +101,22 @@ Public Class userDB
         Kaiwa
         MaxNum
     End Enum
+    Public Enum CasualDetail
+        CasualKisoku = StudyItemDetail_Casual.Kisoku
+        CasualKaiwa = StudyItemDetail_Casual.Kaiwa
+    End Enum
+    Public Enum VowelBlock
+        BasicVowel = kitrDB.KisoPart.Vowel
+    End Enum
+    Public Enum ConsonantBlock
+        BasicConsonant = kitrDB.KisoPart.Consonant
+    End Enum
+    Public Enum studyItemGroup_Index
+        ITEM_MARU = StudyItemGroup.Casual
+    End Enum
+    Public Enum studyItemDetail_Index
+        MARU_TRAIN = StudyItemDetail_Casual.Kaiwa
+    End Enum
     Public Enum PopupGuide
         Idiomu
         Casual
@@ -126,6 +144,15 @@ Public Class userDB
         None = 0
         Ng = 1
         Ok = 2
+    End Enum
+    Public Enum AnswerLevel
+        Learning = AnsweredStatus.Ng
+        MaxLevel = AnsweredStatus.Ok
+    End Enum
+    Public Enum CorrectAnswer
+        NotAnswered = AnsweredStatus.None
+        IncorrectAnswer = AnsweredStatus.Ng
+        CorrectAnswer = AnsweredStatus.Ok
     End Enum
     ''' <summary>
     ''' Bit flags, ORed together in studyday.flags.
@@ -257,7 +284,7 @@ Public Class userDB
         path = strAppPath
         ' A plain prefix test, so "C:\Program Files (x86)\..." also matches when ProgramFiles is
         ' "C:\Program Files". AndAlso keeps Substring from running on a shorter path.
-        If strProgramFiles.Length <= strAppPath.Length AndAlso _
+        If strProgramFiles <> "" AndAlso strProgramFiles.Length <= strAppPath.Length AndAlso _
             strProgramFiles = strAppPath.Substring(0, strProgramFiles.Length) Then
             ' Program Filesの中で実動作している場合は
             ' ユーザー用データはAll Usersのデータフォルダにする
@@ -277,7 +304,7 @@ Public Class userDB
             path = "db"
         End If
         ' Nothing connects until Open is called, and every other method needs the open connection.
-        conn = New SQLiteConnection("Version=3;Data Source=" & path & "\user.db;password='YOUR_DB_PASSWORD'")
+        conn = New SQLiteConnection("Version=3;Data Source=" & System.IO.Path.Combine(path, "user.db") & ";password='YOUR_DB_PASSWORD'")
     End Sub
 
     Public Sub Open()
@@ -1891,7 +1918,7 @@ failure:
     ''' Gives Nothing (DateTime.MinValue) for no row, a NULL date or an error. Rows made by
     ''' OnStudyDayFlag have a NULL date.
     ''' </summary>
-    Public Function GetStudyDay(ByVal studyItemGroup As Integer, ByVal studyItemDetail As Integer, ByVal partNo As Integer, ByVal subPartNo As Integer, ByVal itemNo As Integer)
+    Public Function GetStudyDay(ByVal studyItemGroup As Integer, ByVal studyItemDetail As Integer, Optional ByVal partNo As Integer = -1, Optional ByVal subPartNo As Integer = -1, Optional ByVal itemNo As Integer = 1)
         Dim sql As String
         Dim command As SQLiteCommand
         Dim drs As SQLiteDataReader
@@ -1998,7 +2025,7 @@ failure:
     ''' True when any requested bit is set: stored 3 with flags 1 gives True. flags 0 always gives
     ''' False.
     ''' </summary>
-    Public Function CheckStudyDayFlag(ByVal studyItemGroup As Integer, ByVal studyItemDetail As Integer, ByVal partNo As Integer, ByVal subPartNo As Integer, ByVal itemNo As Integer, ByVal flags As Integer)
+    Public Function CheckStudyDayFlag(ByVal studyItemGroup As Integer, ByVal studyItemDetail As Integer, Optional ByVal partNo As Integer = -1, Optional ByVal subPartNo As Integer = -1, Optional ByVal itemNo As Integer = 1, Optional ByVal flags As Integer = StudyDayFlag.Clear)
         Dim sql As String
         Dim command As SQLiteCommand
         Dim drs As SQLiteDataReader

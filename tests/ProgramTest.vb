@@ -1,0 +1,102 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Starts the program as My.Application does (its main form, on this thread, with a fresh user.db
+''' and trial registry) and drives it as a learner would: clicks, key presses and message boxes.
+''' </summary>
+Public MustInherit Class ProgramTest
+    Protected Const SoundLog As String = "pzsound.log"
+    Private ReadOnly answers As New Queue(Of DialogResult)
+    Private WithEvents answerTimer As Windows.Forms.Timer
+
+    <SetUp>
+    Public Sub StartProgram()
+        Environment.SetEnvironmentVariable("PZSOUND_LOG", IO.Path.GetFullPath(SoundLog))
+        IO.File.Delete(SoundLog)
+        IO.File.Delete(IO.Path.Combine("db", "user.db"))
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Selrano\jalremex", False)
+        answers.Clear()
+        answerTimer = New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+        Dim form As main = Global.jalremex.My.MyProject.Forms.main
+        form.Show()
+        WaitFor(Function() gScrType = ScreenType.ContentsBase AndAlso gCntType = scrContentsBase.ContentsType.Login AndAlso hPopupFrm IsNot Nothing, 20)
+    End Sub
+
+    <TearDown>
+    Public Sub CloseProgram()
+        answerTimer.Dispose()
+        If hMain IsNot Nothing AndAlso Not hMain.IsDisposed Then hMain.Close()
+        Pump(200)
+    End Sub
+
+    ''' <summary>Pumps the program's messages until the condition holds; fails after the timeout.</summary>
+    Protected Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 10)
+        Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
+        Do Until condition()
+            If DateTime.Now > limit Then Assert.Fail("timed out waiting for the program")
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Protected Sub Pump(ByVal milliseconds As Integer)
+        Dim limit As DateTime = DateTime.Now.AddMilliseconds(milliseconds)
+        Do While DateTime.Now < limit
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>The next message box that the program shows is answered with this button.</summary>
+    Protected Sub Answer(ByVal result As DialogResult)
+        answers.Enqueue(result)
+    End Sub
+
+    Private Sub AnswerTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerTimer.Tick
+        If answers.Count = 0 Then Exit Sub
+        For Each f As Form In Application.OpenForms
+            If f.GetType().Name.Contains("MessageBox") Then
+                Dim button As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = answers.Peek())
+                If button IsNot Nothing Then
+                    answers.Dequeue()
+                    button.PerformClick()
+                End If
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Raises a control's Click, as a mouse click on it does.</summary>
+    Protected Sub Click(ByVal ctrl As Control)
+        Raise(ctrl, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Presses and releases the left button at (x, y) of a drawn screen.</summary>
+    Protected Sub ClickAt(ByVal ctrl As Control, ByVal x As Integer, ByVal y As Integer)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+        Raise(ctrl, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
+        Raise(ctrl, "OnMouseDown", e)
+        Raise(ctrl, "OnMouseUp", e)
+        Raise(ctrl, "OnMouseClick", e)
+        Application.DoEvents()
+    End Sub
+
+    Protected Sub PressKey(ByVal ctrl As Control, ByVal key As Keys)
+        Raise(ctrl, "OnKeyDown", New KeyEventArgs(key))
+        Raise(ctrl, "OnKeyUp", New KeyEventArgs(key))
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Raise(ByVal ctrl As Control, ByVal method As String, ByVal e As EventArgs)
+        Dim m As MethodInfo = GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing)
+        m.Invoke(ctrl, {e})
+    End Sub
+
+    ''' <summary>The panel that the contents screen shows now (cntLogin, cntMenu, cntTraning, …).</summary>
+    Protected ReadOnly Property Contents As UserControl
+        Get
+            Return DirectCast(hCurScreen, scrContentsBase).curPanel
+        End Get
+    End Property
+End Class

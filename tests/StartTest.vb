@@ -1,0 +1,15 @@
+''' <summary>Job 1: start, title screen with its opening sound, then the login screen.</summary>
+<TestFixture>
+Public Class StartTest
+    Inherits ProgramTest
+
+    <Test>
+    Public Sub TitleScreenGivesWayToLoginWithBothDatabasesOpen()
+        Assert.That(IO.File.ReadAllText(SoundLog), Does.Contain("1opening.wav"))
+        Dim login As cntLogin = DirectCast(Contents, cntLogin)
+        Assert.That(Enumerable.Range(1, 4).Select(Function(n) login.Controls.Find("btnName" & n, True).Length).Sum(), [Is].EqualTo(4))
+        Assert.That(gKitrDB.GetIdiomQuestionNum(-1), [Is].EqualTo(301))
+        Assert.That(gUserDB.GetSystem().version, [Is].EqualTo(65536))
+        Assert.That(TypeOf hPopupFrm Is frmUser, "an empty learner list opens the learner form")
+    End Sub
+End Class
