@@ -9,15 +9,27 @@ out="$top/src/bin/Debug"
 links="$(mktemp -d)"; mkdir -p "$links/http:/ranking.example/KiTR"
 ln -s "$top/stubs/bin/iexplore.exe" "$links/http:/ranking.example/KiTR/KiTR-ranking.php"
 export MONO_IOMAP=all PATH="$links:$top/stubs/bin:$PATH"
+# The ranking server's stand-in (stubs/RankingServer) runs in the background on 127.0.0.1 as the
+# HTTP proxy that the program's requests go through (http_proxy); stopped when this script ends.
+ranking() {
+  dotnet build "$top/stubs/RankingServer/RankingServer.vbproj" -nologo -v q
+  local port="${RANKING_PORT:-8731}"
+  mono "$top/stubs/RankingServer/bin/Debug/net48/RankingServer.exe" "$port" "$@" & srv=$!
+  trap 'kill $srv 2>/dev/null' EXIT; trap 'exit 143' INT TERM
+  for _ in $(seq 50); do (: <"/dev/tcp/127.0.0.1/$port") 2>/dev/null && break; sleep 0.1; done
+  export http_proxy="http://127.0.0.1:$port"
+}
 case "${1:-}" in
   test)
     dotnet build "$top/tests/jalremex.Tests.vbproj" -nologo -v q
+    ranking
     # The runner is copied beside the program, whose Application.StartupPath then holds db/.
     cp -r "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/nunit.consolerunner/3.22.0/tools/. "$out"
     cd "$out" && xvfb-run -a mono nunit3-console.exe jalremex.Tests.dll --inprocess --noresult ;;
   start)
     dotnet build "$top/src/jalremex.vbproj" -nologo -v q
+    ranking "$out/ranking-scores.txt"   # the scores sent are kept from run to run
     cd "$out"
-    if [ -n "${DISPLAY:-}" ]; then exec mono jalremex.exe; else exec xvfb-run -a mono jalremex.exe; fi ;;
+    if [ -n "${DISPLAY:-}" ]; then mono jalremex.exe; else xvfb-run -a mono jalremex.exe; fi ;;
   *) echo "usage: $0 test|start" >&2; exit 2 ;;
 esac

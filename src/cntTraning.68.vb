@@ -102,6 +102,7 @@ Partial Public Class cntTraning
                 Tra35hyokaBmp = My.Resources._3_5_Hyoka_Exce
         End Select
 
+        Call TraSetKiroku(2, 0, If(TraCategoryInt > 4, 2, 1), If(TraCategoryInt > 4, TraCategoryInt - 4, TraCategoryInt), TraMaruNoInt, True)
         tmp_syutudai_num = CStr(gUserDBUtil.GetAnsweredNum(2, 0, -1, -1, -1))
         tmp_touroku_num = CStr(gKitrDBUtil.GetQuestionNum(2, 0, -1, -1, -1))
 
