@@ -17,6 +17,12 @@ Public MustInherit Class ProgramTest
         IO.File.Delete(IO.Path.Combine("db", "user.db"))
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Selrano\jalremex", False)
         answers.Clear()
+        ' Module1's state starts as in a new process.
+        gScrType = ScreenType.Title
+        gCntType = scrContentsBase.ContentsType.Login
+        hPopupFrm = Nothing
+        gLoginTime = Nothing
+        gTrialMsgLock = 0
         answerTimer = New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
         Dim form As main = Global.jalremex.My.MyProject.Forms.main
         form.Show()
@@ -34,7 +40,7 @@ Public MustInherit Class ProgramTest
     Protected Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 10)
         Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
         Do Until condition()
-            If DateTime.Now > limit Then Assert.Fail("timed out waiting for the program")
+            If DateTime.Now > limit Then Assert.Fail("timed out waiting for the program: screen " & gScrType.ToString() & ", contents " & gCntType.ToString() & ", popup " & If(hPopupFrm Is Nothing, "none", hPopupFrm.GetType().Name))
             Application.DoEvents()
             Thread.Sleep(10)
         Loop
@@ -53,15 +59,13 @@ Public MustInherit Class ProgramTest
         answers.Enqueue(result)
     End Sub
 
+    ''' <summary>Answers an open message box with the next queued button, else with its last one.</summary>
     Private Sub AnswerTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerTimer.Tick
-        If answers.Count = 0 Then Exit Sub
-        For Each f As Form In Application.OpenForms
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name.Contains("MessageBox") Then
-                Dim button As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = answers.Peek())
-                If button IsNot Nothing Then
-                    answers.Dequeue()
-                    button.PerformClick()
-                End If
+                Dim buttons As List(Of Button) = f.Controls.OfType(Of Button)().ToList()
+                Dim wanted As String = If(answers.Count > 0, answers.Dequeue().ToString(), buttons.Last().Text)
+                buttons.First(Function(b) b.Text.Replace("&", "") = wanted).PerformClick()
                 Exit Sub
             End If
         Next
@@ -91,6 +95,25 @@ Public MustInherit Class ProgramTest
     Private Shared Sub Raise(ByVal ctrl As Control, ByVal method As String, ByVal e As EventArgs)
         Dim m As MethodInfo = GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing)
         m.Invoke(ctrl, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Fills the open learner form (frmUser) and presses OK; the trial notice that follows is
+    ''' answered No, so the new learner is logged in to the course menu.
+    ''' </summary>
+    Protected Sub CreateLearnerAndLogin(ByVal name As String, Optional ByVal nickname As String = "nick")
+        WaitFor(Function() TypeOf hPopupFrm Is frmUser AndAlso hPopupFrm.Visible)
+        Dim form As frmUser = DirectCast(hPopupFrm, frmUser)
+        form.tbUser.Text = name
+        form.cbEdYear.SelectedIndex = 1
+        form.cbEdMonth.SelectedIndex = 0
+        form.cbEdDay.SelectedIndex = 0
+        form.tbNickName.Text = nickname
+        If nickname <> "" Then form.cbAddress.SelectedIndex = 1
+        form.tbAge.Text = "30"
+        Answer(DialogResult.No)
+        Click(form.btnOk)
+        WaitFor(Function() gCntType = scrContentsBase.ContentsType.Menu AndAlso IsLogin())
     End Sub
 
     ''' <summary>The panel that the contents screen shows now (cntLogin, cntMenu, cntTraning, …).</summary>

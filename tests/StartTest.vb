@@ -12,4 +12,11 @@ Public Class StartTest
         Assert.That(gUserDB.GetSystem().version, [Is].EqualTo(65536))
         Assert.That(TypeOf hPopupFrm Is frmUser, "an empty learner list opens the learner form")
     End Sub
+
+    <Test>
+    Public Sub NewLearnerIsLoggedInToTheCourseMenu()
+        CreateLearnerAndLogin("Hanako")
+        Assert.That(TypeOf Contents Is cntMenu)
+        Assert.That(gUserDB.GetUser().name, [Is].EqualTo("Hanako"))
+    End Sub
 End Class
