@@ -115,18 +115,8 @@ Public Class frmUser
 
         ' Without a name nothing is saved: cntLogin takes a learner without a name for an empty slot.
         If tbUser.Text <> "" Then
-            '入力チェック
-            If cbEdYear.SelectedIndex < 0 OrElse cbEdMonth.SelectedIndex < 0 OrElse cbEdDay.SelectedIndex < 0 _
-                OrElse CInt(cbEdDay.Text) > Date.DaysInMonth(CInt(cbEdYear.Text), CInt(cbEdMonth.Text)) Then
-                MsgBox("終了日を正しく選択してください", MsgBoxStyle.OkOnly, "入力エラー")
-                Exit Sub
-            End If
-            ' Age may stay empty (stored as -1); otherwise it must be digits only.
-            If tbAge.Text Like "*[!0-9]*" Then
-                MsgBox("アラビア数字で半角数値を入力してください", MsgBoxStyle.OkOnly, "入力エラー")
-                Exit Sub
-            End If
-
+            ' A field that does not convert (an age in letters, an end date not chosen) keeps the form open.
+            On Error GoTo ErrorHandler
             user.name = tbUser.Text
             user.endTra = New Date(CInt(cbEdYear.Text), CInt(cbEdMonth.Text), CInt(cbEdDay.Text))
             user.nickname = tbNickName.Text
@@ -140,6 +130,10 @@ Public Class frmUser
         '結果通知
         popupParam = PopupParamValue.Ok
         PopupClose()
+        Exit Sub
+
+ErrorHandler:
+        MsgBox("アラビア数字で半角数値を入力してください", MsgBoxStyle.OkOnly, "入力エラー")
     End Sub
 
 End Class
