@@ -29,7 +29,7 @@ Partial Class cutVideo
         'AxWindowsMediaPlayer1
         '
         Me.AxWindowsMediaPlayer1.Enabled = True
-        Me.AxWindowsMediaPlayer1.Location = New System.Drawing.Point(26, 44)
+        Me.AxWindowsMediaPlayer1.Location = New System.Drawing.Point(132, 42)
         Me.AxWindowsMediaPlayer1.Name = "AxWindowsMediaPlayer1"
         Me.AxWindowsMediaPlayer1.Size = New System.Drawing.Size(432, 322)
         Me.AxWindowsMediaPlayer1.TabIndex = 0
@@ -37,7 +37,7 @@ Partial Class cutVideo
         'cutVideo
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(484, 440)
+        Me.ClientSize = New System.Drawing.Size(696, 477)
         Me.Controls.Add(Me.AxWindowsMediaPlayer1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "cutVideo"

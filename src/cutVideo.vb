@@ -52,18 +52,18 @@ Public Class cutVideo
         TraPlayBmp = My.Resources._7_4_Popup_PlayButton_def
         TraReturnBmp = My.Resources._7_4_2_popupvideo_return_def
 
-        ' Fixed pixel positions inside the 484x440 client area; the player sits 2 px inside the
+        ' Fixed pixel positions inside the 696x477 client area; the player sits 2 px inside the
         ' video base, as on the 7-4-2 screen.
-        TraVideoBaseRect.X = 24
-        TraVideoBaseRect.Y = 42
+        TraVideoBaseRect.X = 130
+        TraVideoBaseRect.Y = 40
         TraVideoBaseRect.Width = TraVideoBaseBmp.Width
         TraVideoBaseRect.Height = TraVideoBaseBmp.Height
-        TraPlayRect.X = 24
-        TraPlayRect.Y = 380
+        TraPlayRect.X = 130
+        TraPlayRect.Y = 410
         TraPlayRect.Width = TraPlayBmp.Width
         TraPlayRect.Height = TraPlayBmp.Height
-        TraReturnRect.X = 340
-        TraReturnRect.Y = 380
+        TraReturnRect.X = 426
+        TraReturnRect.Y = 410
         TraReturnRect.Width = TraReturnBmp.Width
         TraReturnRect.Height = TraReturnBmp.Height
 
