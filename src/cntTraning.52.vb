@@ -703,9 +703,9 @@ Partial Public Class cntTraning
                         .studyItemGroup = 4
                         .studyItemDetail = 0
                         ' Both IDs come from column 13 of the current question row, sub-fields 1
-                        ' and 2. CInt throws InvalidCastException if either one is not numeric.
+                        ' and 4. CInt throws InvalidCastException if either one is not numeric.
                         .itemNo = CInt(TraDB2str(Tra33qcnt, 13, 1))    '登録
-                        .no = CInt(TraDB2str(Tra33qcnt, 13, 2))
+                        .no = CInt(TraDB2str(Tra33qcnt, 13, 4))
                     End With
 
 
@@ -1165,7 +1165,7 @@ Partial Public Class cntTraning
                                     .studyItemGroup = 4
                                     .studyItemDetail = 0
                                     .itemNo = CInt(TraDB2str(i, 13, 1))    '登録
-                                    .no = CInt(TraDB2str(i, 13, 2))
+                                    .no = CInt(TraDB2str(i, 13, 4))
                                 End With
 
                                 Dim ret = gUserDB.AddMyFolder(folderItem)

@@ -541,7 +541,7 @@ Partial Public Class cntTraning
                         str.partNo = -1
                         str.subPartNo = -1
                         str.itemNo = CInt(TraDB2str(Tra33qcnt, 13, 1))
-                        str.no = CInt(TraDB2str(Tra33qcnt, 13, 2))
+                        str.no = CInt(TraDB2str(Tra33qcnt, 13, 4))
                         ' The messages treat 1 as added, 2 as already in the folder, and any other
                         ' value as a failure. Each message is prefixed with the question's title
                         ' from column 1.
@@ -1144,7 +1144,7 @@ Partial Public Class cntTraning
                                     str.partNo = -1
                                     str.subPartNo = -1
                                     str.itemNo = CInt(TraDB2str(i, 13, 1))
-                                    str.no = CInt(TraDB2str(i, 13, 2))
+                                    str.no = CInt(TraDB2str(i, 13, 4))
                                     Select Case gUserDB.AddMyFolder(str)
                                         Case 1
                                             MsgBox(TraDB2str(i, 1, 0) & vbCrLf & "をマイフォルダに登録しました", MsgBoxStyle.OkOnly, TraDialogTitle)

@@ -167,7 +167,7 @@ Partial Public Class cntTraning
                 Dim datNothing As Date = Nothing                            '初期化
                 Dim datTempStr As String                                      '日付一時保存用変数
                 Dim qNumStr As String                                         '問題数一時保存用変数
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 1)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 1)
                 If datV = datNothing Then
                     Tra31subStr(0) = "－"
                 Else
@@ -176,91 +176,91 @@ Partial Public Class cntTraning
                     Tra31subStr(0) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（11日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 2)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 2)
                 If datV = datNothing Then
                     Tra31subStr(1) = "－"
                 Else
                     Tra31subStr(1) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（12日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 3)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 3)
                 If datV = datNothing Then
                     Tra31subStr(2) = "－"
                 Else
                     Tra31subStr(2) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（13日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 4)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 4)
                 If datV = datNothing Then
                     Tra31subStr(3) = "－"
                 Else
                     Tra31subStr(3) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（14日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 5)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 5)
                 If datV = datNothing Then
                     Tra31subStr(4) = "－"
                 Else
                     Tra31subStr(4) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（15日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 6)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 6)
                 If datV = datNothing Then
                     Tra31subStr(5) = "－"
                 Else
                     Tra31subStr(5) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（16日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 7)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 7)
                 If datV = datNothing Then
                     Tra31subStr(6) = "－"
                 Else
                     Tra31subStr(6) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（17日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 8)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 8)
                 If datV = datNothing Then
                     Tra31subStr(7) = "－"
                 Else
                     Tra31subStr(7) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（18日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 9)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 9)
                 If datV = datNothing Then
                     Tra31subStr(8) = "－"
                 Else
                     Tra31subStr(8) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（19日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 10)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 10)
                 If datV = datNothing Then
                     Tra31subStr(9) = "－"
                 Else
                     Tra31subStr(9) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（20日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 11)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 11)
                 If datV = datNothing Then
                     Tra31subStr(10) = "－"
                 Else
                     Tra31subStr(10) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（21日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 12)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 12)
                 If datV = datNothing Then
                     Tra31subStr(11) = "－"
                 Else
                     Tra31subStr(11) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（22日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 13)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 13)
                 If datV = datNothing Then
                     Tra31subStr(12) = "－"
                 Else
                     Tra31subStr(12) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（23日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 14)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 14)
                 If datV = datNothing Then
                     Tra31subStr(13) = "－"
                 Else
@@ -268,7 +268,7 @@ Partial Public Class cntTraning
                 End If
                 'X/X設定
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 1)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 1)
                 ' The question total uses the same lesson number as the answered count on the line
                 ' before. Both numbers must change together if lessons are renumbered.
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(1)
@@ -276,87 +276,87 @@ Partial Public Class cntTraning
                 ' slash, so 3 and 12 give "3/12".
                 Tra31sub2Str(0) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 2)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 2)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(2)
                 Tra31sub2Str(1) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 3)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 3)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(3)
                 Tra31sub2Str(2) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 4)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 4)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(4)
                 Tra31sub2Str(3) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 5)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 5)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(5)
                 Tra31sub2Str(4) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 6)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 6)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(6)
                 Tra31sub2Str(5) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 7)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 7)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(7)
                 Tra31sub2Str(6) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 8)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 8)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(8)
                 Tra31sub2Str(7) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 9)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 9)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(9)
                 Tra31sub2Str(8) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 10)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 10)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(10)
                 Tra31sub2Str(9) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 11)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 11)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(11)
                 Tra31sub2Str(10) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 12)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 12)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(12)
                 Tra31sub2Str(11) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 13)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 13)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(13)
                 Tra31sub2Str(12) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 14)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 14)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(14)
                 Tra31sub2Str(13) = datTempStr & "/" & qNumStr
                 Dim bufF As Boolean                                      '１時保存用変数
                 ' Mark boxes are indexed from 1, one ahead of the text slots. Lesson 1 goes to box
                 ' 1 while its date and count go to slot 0.
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 1, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 1, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(1) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 2, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 2, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(2) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 3, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 3, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(3) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 4, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 4, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(4) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 5, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 5, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(5) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 6, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 6, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(6) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 7, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 7, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(7) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 8, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 8, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(8) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 9, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 9, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(9) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 10, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 10, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(10) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 11, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 11, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(11) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 12, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 12, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(12) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 13, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 13, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(13) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 14, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 14, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(14) = bufF                                        '●格納
             ' Lesson numbers 15 to 28 fill text slots 0 to 13 (slot = lesson - 15) and mark boxes
             ' 1 to 14 (box = lesson - 14).
@@ -367,98 +367,98 @@ Partial Public Class cntTraning
                 Dim datNothing As Date = Nothing                            '初期化
                 Dim datTempStr As String                                      '日付一時保存用変数
                 Dim qNumStr As String                                         '問題数一時保存用変数
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 15)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 15)
                 If datV = datNothing Then
                     Tra31subStr(0) = "－"
                 Else
                     Tra31subStr(0) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（25日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 16)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 16)
                 If datV = datNothing Then
                     Tra31subStr(1) = "－"
                 Else
                     Tra31subStr(1) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（26日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 17)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 17)
                 If datV = datNothing Then
                     Tra31subStr(2) = "－"
                 Else
                     Tra31subStr(2) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（27日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 18)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 18)
                 If datV = datNothing Then
                     Tra31subStr(3) = "－"
                 Else
                     Tra31subStr(3) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（28日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 19)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 19)
                 If datV = datNothing Then
                     Tra31subStr(4) = "－"
                 Else
                     Tra31subStr(4) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（29日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 20)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 20)
                 If datV = datNothing Then
                     Tra31subStr(5) = "－"
                 Else
                     Tra31subStr(5) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（30日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 21)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 21)
                 If datV = datNothing Then
                     Tra31subStr(6) = "－"
                 Else
                     Tra31subStr(6) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（31日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 22)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 22)
                 If datV = datNothing Then
                     Tra31subStr(7) = "－"
                 Else
                     Tra31subStr(7) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（32日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 23)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 23)
                 If datV = datNothing Then
                     Tra31subStr(8) = "－"
                 Else
                     Tra31subStr(8) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（33日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 24)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 24)
                 If datV = datNothing Then
                     Tra31subStr(9) = "－"
                 Else
                     Tra31subStr(9) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（34日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 25)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 25)
                 If datV = datNothing Then
                     Tra31subStr(10) = "－"
                 Else
                     Tra31subStr(10) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（35日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 26)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 26)
                 If datV = datNothing Then
                     Tra31subStr(11) = "－"
                 Else
                     Tra31subStr(11) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（36日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 27)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 27)
                 If datV = datNothing Then
                     Tra31subStr(12) = "－"
                 Else
                     Tra31subStr(12) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（37日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 28)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 28)
                 If datV = datNothing Then
                     Tra31subStr(13) = "－"
                 Else
@@ -466,89 +466,89 @@ Partial Public Class cntTraning
                 End If
                 'X/X設定
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 15)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 15)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(15)
                 Tra31sub2Str(0) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 16)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 16)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(16)
                 Tra31sub2Str(1) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 17)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 17)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(17)
                 Tra31sub2Str(2) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 18)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 18)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(18)
                 Tra31sub2Str(3) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 19)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 19)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(19)
                 Tra31sub2Str(4) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 20)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 20)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(20)
                 Tra31sub2Str(5) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 21)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 21)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(21)
                 Tra31sub2Str(6) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 22)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 22)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(22)
                 Tra31sub2Str(7) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 23)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 23)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(23)
                 Tra31sub2Str(8) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 24)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 24)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(24)
                 Tra31sub2Str(9) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 25)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 25)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(25)
                 Tra31sub2Str(10) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 26)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 26)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(26)
                 Tra31sub2Str(11) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 27)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 27)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(27)
                 Tra31sub2Str(12) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 28)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 28)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(28)
                 Tra31sub2Str(13) = datTempStr & "/" & qNumStr
                 Dim bufF As Boolean                                      '１時保存用変数
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 15, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 15, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(1) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 16, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 16, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(2) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 17, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 17, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(3) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 18, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 18, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(4) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 19, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 19, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(5) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 20, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 20, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(6) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 21, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 21, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(7) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 22, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 22, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(8) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 23, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 23, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(9) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 24, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 24, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(10) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 25, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 25, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(11) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 26, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 26, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(12) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 27, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 27, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(13) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 28, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 28, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(14) = bufF                                        '●格納
             ' This group has only four lessons, 29 to 32. Only slots 0 to 3 and boxes 1 to 4 are
             ' written here, so higher entries keep whatever an earlier group left in them.
@@ -559,28 +559,28 @@ Partial Public Class cntTraning
                 Dim datNothing As Date = Nothing                            '初期化
                 Dim datTempStr As String                                      '日付一時保存用変数
                 Dim qNumStr As String                                         '問題数一時保存用変数
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 29)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 29)
                 If datV = datNothing Then
                     Tra31subStr(0) = "－"
                 Else
                     Tra31subStr(0) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（62日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 30)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 30)
                 If datV = datNothing Then
                     Tra31subStr(1) = "－"
                 Else
                     Tra31subStr(1) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（63日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 31)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 31)
                 If datV = datNothing Then
                     Tra31subStr(2) = "－"
                 Else
                     Tra31subStr(2) = datV.ToString("yyyy.MM.dd")
                 End If
                 '日付（64日付）設定
-                datV = gUserDB.GetStudyDay(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 32)
+                datV = gUserDB.GetStudyDay(userDB.StudyItemGroup.Casual, 1, -1, -1, 32)
                 If datV = datNothing Then
                     Tra31subStr(3) = "－"
                 Else
@@ -588,29 +588,29 @@ Partial Public Class cntTraning
                 End If
                 'X/X設定
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 29)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 29)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(29)
                 Tra31sub2Str(0) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 30)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 30)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(30)
                 Tra31sub2Str(1) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 31)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 31)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(31)
                 Tra31sub2Str(2) = datTempStr & "/" & qNumStr
                 'X設定
-                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 32)
+                datTempStr = gUserDBUtil.GetAnsweredNum(userDB.StudyItemGroup.Casual, 1, -1, -1, 32)
                 qNumStr = gKitrDB.GetCasualKaiwaQuestionNum(32)
                 Tra31sub2Str(3) = datTempStr & "/" & qNumStr
                 Dim bufF As Boolean                                      '１時保存用変数
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 29, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 29, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(1) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 30, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 30, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(2) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 31, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 31, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(3) = bufF                                        '●格納
-                bufF = gUserDB.CheckStudyDayFlag(userDB.MenuItemGroup.CasualKaiwa, 1, -1, -1, 32, 1)    '●一時保存
+                bufF = gUserDB.CheckStudyDayFlag(userDB.StudyItemGroup.Casual, 1, -1, -1, 32, 1)    '●一時保存
                 TraNijyumaruCompleteSW_BOX(4) = bufF                                        '●格納
         End Select
 
