@@ -37,7 +37,7 @@ Public Class AppliedTest
         TypeAnswer(tra, "broke down")                         ' "I (broke down) in tears." is no 10
         Assert.That(gUserDB.GetAnswered(3, 1, -1, -1, 1, 10), [Is].EqualTo(2))
         WaitMode(tra, "94")
-        Assert.That(Field(tra, "TraSeikaiInt"), [Is].EqualTo(1))
+        Assert.That(GetField(tra, "TraSeikaiInt"), [Is].EqualTo(1))
         NextQuestion(tra)
         WaitMode(tra, "931")
         TypeAnswer(tra, "x")
@@ -47,16 +47,16 @@ Public Class AppliedTest
         ClickIn(tra, "Tra93seisekiRect")
         WaitMode(tra, "95")
         Dim today As String = Date.Today.ToString("yyyy.MM.dd")
-        Assert.That(Field(tra, "Tra31subStr")(1), [Is].EqualTo(today))
-        Assert.That(Field(tra, "Tra31sub2Str")(1), [Is].EqualTo("1/9"))
+        Assert.That(GetField(tra, "Tra31subStr")(1), [Is].EqualTo(today))
+        Assert.That(GetField(tra, "Tra31sub2Str")(1), [Is].EqualTo("1/9"))
         ClickIn(tra, "Tra95subRect", 1, 0)                    ' band B's set result
         WaitMode(tra, "96")
-        Dim marks As String() = Field(tra, "TraSeiHiBox")
+        Dim marks As String() = GetField(tra, "TraSeiHiBox")
         Assert.That(marks.Take(3), [Is].EqualTo({"○", "×", ""}))
-        Dim toSelect As Rectangle = Field(tra, "Tra95ToSelectRect")
-        ClickAt(tra, Field(tra, "Tra95ToMenuRect").X + 1, toSelect.Y + toSelect.Height \ 2)
+        Dim toSelect As Rectangle = GetField(tra, "Tra95ToSelectRect")
+        ClickAt(tra, GetField(tra, "Tra95ToMenuRect").X + 1, toSelect.Y + toSelect.Height \ 2)
         WaitMode(tra, "911")
-        Assert.That(Field(tra, "Tra31subStr")(1), [Is].EqualTo(today))
+        Assert.That(GetField(tra, "Tra31subStr")(1), [Is].EqualTo(today))
     End Sub
 
     <Test>
@@ -78,18 +78,18 @@ Public Class AppliedTest
         TypeAnswer(tra, "gonna")                              ' "I'm (gonna) call you."
         Assert.That(gUserDB.GetAnswered(4, 0, -1, -1, 1, 1), [Is].EqualTo(2))
         WaitMode(tra, "A4")
-        Assert.That(Field(tra, "TraSeikaiInt"), [Is].EqualTo(1))
+        Assert.That(GetField(tra, "TraSeikaiInt"), [Is].EqualTo(1))
         NextQuestion(tra)
         WaitMode(tra, "A3")
-        Assert.That(Field(tra, "Tra33Musikuistr"), [Is].EqualTo("I'm (gonna) help him."))
+        Assert.That(GetField(tra, "Tra33Musikuistr"), [Is].EqualTo("I'm (gonna) help him."))
         TypeAnswer(tra, "gona")
         WaitMode(tra, "A4")
         Assert.That(gUserDB.GetAnswered(4, 0, -1, -1, 1, 2), [Is].EqualTo(1))
 
         ClickIn(tra, "Tra93seisekiRect")
         WaitMode(tra, "A5")
-        Assert.That(Field(tra, "Tra31subStr")(0), [Is].EqualTo(Date.Today.ToString("yyyy.MM.dd")))
-        Assert.That(Field(tra, "Tra31sub2Str")(0), [Is].EqualTo("1/5"))
+        Assert.That(GetField(tra, "Tra31subStr")(0), [Is].EqualTo(Date.Today.ToString("yyyy.MM.dd")))
+        Assert.That(GetField(tra, "Tra31sub2Str")(0), [Is].EqualTo("1/5"))
     End Sub
 
     <Test>
@@ -104,12 +104,12 @@ Public Class AppliedTest
         TypeAnswer(tra, "where's")                            ' "Excuse me, (where's) the airport?"
         Assert.That(gUserDB.GetAnswered(4, 1, -1, -1, 1, 1), [Is].EqualTo(2))
         WaitMode(tra, "B4")
-        Assert.That(Field(tra, "TraSeikaiInt"), [Is].EqualTo(1))
+        Assert.That(GetField(tra, "TraSeikaiInt"), [Is].EqualTo(1))
 
         ClickIn(tra, "Tra93seisekiRect")
         WaitMode(tra, "B5")
-        Assert.That(Field(tra, "Tra31subStr")(0), [Is].EqualTo(Date.Today.ToString("yyyy.MM.dd")))
-        Assert.That(Field(tra, "Tra31sub2Str")(0), [Is].EqualTo("1/8"))
+        Assert.That(GetField(tra, "Tra31subStr")(0), [Is].EqualTo(Date.Today.ToString("yyyy.MM.dd")))
+        Assert.That(GetField(tra, "Tra31sub2Str")(0), [Is].EqualTo("1/8"))
     End Sub
 
     ''' <summary>The keys carry no case: the boxes take the answer's capitals and the judge ignores case.</summary>
@@ -124,7 +124,7 @@ Public Class AppliedTest
         ClickIn(OpenGuide(), "TraStartRect")
         WaitMode(tra, "932")
         TypeAnswer(tra, "I asked for some help.")
-        Assert.That(Field(tra, "TraQaBox")(0), [Is].EqualTo("○"))
+        Assert.That(GetField(tra, "TraQaBox")(0), [Is].EqualTo("○"))
         Assert.That(gUserDB.GetAnswered(3, 0, -1, -1, 1, 1), [Is].EqualTo(2))
     End Sub
 
@@ -138,9 +138,9 @@ Public Class AppliedTest
         StartThroughGuide(tra, "A3")
         tra.Timer1.Interval = 5                               ' the 20-second countdown, faster
         WaitMode(tra, "A4", 30)
-        Assert.That(Field(tra, "TraRimtTimeInt"), [Is].EqualTo(0))
+        Assert.That(GetField(tra, "TraRimtTimeInt"), [Is].EqualTo(0))
         Assert.That(gUserDB.GetAnswered(4, 0, -1, -1, 1, 1), [Is].EqualTo(1))
-        Assert.That(Field(tra, "TraMatigaiInt"), [Is].EqualTo(1))
+        Assert.That(GetField(tra, "TraMatigaiInt"), [Is].EqualTo(1))
     End Sub
 
     ''' <summary>
@@ -155,31 +155,31 @@ Public Class AppliedTest
         ClickIn(tra, "Tra31subRect", 0)
         WaitMode(tra, "A2")
         ClickIn(tra, "TraNaviRect")                           ' shuffle
-        Assert.That(Field(tra, "Tra92RndChakSW"), [Is].True)
+        Assert.That(GetField(tra, "Tra92RndChakSW"), [Is].True)
         StartThroughGuide(tra, "A3")
         TypeAnswer(tra, "x")
         WaitMode(tra, "A4")
-        Dim shown As String = Field(tra, "Tra33Musikuistr")
+        Dim shown As String = GetField(tra, "Tra33Musikuistr")
         Answer(DialogResult.OK)
         ClickIn(tra, "Tra33QRect", 2)                         ' Add to MyFolder
         ClickIn(tra, "Tra93seisekiRect")
         WaitMode(tra, "A5")
         ClickIn(tra, "Tra95subRect", 0, 0)                    ' rule 1's set result, shuffled again
         WaitMode(tra, "A6")
-        Dim row As Integer = Array.FindIndex(DirectCast(Field(tra, "TraSeiHiBox"), String()), Function(m) m <> "")
-        Dim icon As Rectangle = DirectCast(Field(tra, "Tra35MyFolderIconRect"), Rectangle())(row)
-        Dim line As Rectangle = DirectCast(Field(tra, "Tra35VoiceIconRect"), Rectangle())(row)
+        Dim row As Integer = Array.FindIndex(DirectCast(GetField(tra, "TraSeiHiBox"), String()), Function(m) m <> "")
+        Dim icon As Rectangle = DirectCast(GetField(tra, "Tra35MyFolderIconRect"), Rectangle())(row)
+        Dim line As Rectangle = DirectCast(GetField(tra, "Tra35VoiceIconRect"), Rectangle())(row)
         Answer(DialogResult.OK)
-        ClickAt(tra, icon.X + icon.Width \ 2, line.Y + line.Height \ 2 + Field(tra, "TraSclBarPos").Y)
+        ClickAt(tra, icon.X + icon.Width \ 2, line.Y + line.Height \ 2 + GetField(tra, "TraSclBarPos").Y)
 
         Click(DirectCast(hCurScreen, scrContentsBase).btnMyFolder)
         WaitFor(Function() TypeOf Contents Is cntMyFolder)
         Dim folder As cntMyFolder = DirectCast(Contents, cntMyFolder)
-        Dim items As ArrayList = Field(folder, "aryList")
+        Dim items As ArrayList = GetField(folder, "aryList")
         Assert.That(items.Count, [Is].EqualTo(1))
         Dim item As userDB.structMyFolder = items(0)
         Dim text As Object = GetType(cntMyFolder).GetMethod("GetTextList", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(folder, {item.studyItemGroup, item.studyItemDetail, item.partNo, item.subPartNo, item.itemNo, item.no})
-        Assert.That(Field(text, "strEnglish"), [Is].EqualTo(shown))
+        Assert.That(GetField(text, "strEnglish"), [Is].EqualTo(shown))
         Assert.That(gUserDB.GetAnswered(item.studyItemGroup, item.studyItemDetail, item.partNo, item.subPartNo, item.itemNo, item.no), [Is].EqualTo(1))
     End Sub
 
@@ -265,7 +265,7 @@ Public Class AppliedTest
     End Function
 
     Private Function PressApplied() As cntTraning
-        WaitFor(Function() TypeOf Contents Is cntMenu AndAlso DirectCast(Field(Contents, "TraMenuBtnRect"), Rectangle())(2).Width > 0)
+        WaitFor(Function() TypeOf Contents Is cntMenu AndAlso DirectCast(GetField(Contents, "TraMenuBtnRect"), Rectangle())(2).Width > 0)
         ClickIn(Contents, "TraMenuBtnRect", 2)
         WaitFor(Function() TypeOf Contents Is cntTraning AndAlso DirectCast(Contents, cntTraning).TraMode = "81")
         Return DirectCast(Contents, cntTraning)
@@ -294,11 +294,11 @@ Public Class AppliedTest
 
     ''' <summary>Return on an answer screen, once its one-second key pause is over.</summary>
     Private Sub NextQuestion(ByVal tra As cntTraning)
-        WaitFor(Function() Not CBool(Field(tra, "TraiKeyPouseSW")))
+        WaitFor(Function() Not CBool(GetField(tra, "TraiKeyPouseSW")))
         PressKey(tra, Keys.Return)
     End Sub
 
-    Private Sub WaitMode(ByVal tra As cntTraning, ByVal mode As String, Optional ByVal seconds As Double = 10)
+    Private Overloads Sub WaitMode(ByVal tra As cntTraning, ByVal mode As String, Optional ByVal seconds As Double = 10)
         Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
         Do Until tra.TraMode = mode
             If DateTime.Now > limit Then Assert.Fail("still in mode " & tra.TraMode & ", waiting for " & mode)
@@ -309,12 +309,8 @@ Public Class AppliedTest
 
     ''' <summary>Clicks the middle of a rectangle that the control hit-tests.</summary>
     Private Sub ClickIn(ByVal ctrl As Control, ByVal name As String, ParamArray ByVal index As Integer())
-        Dim value As Object = Field(ctrl, name)
+        Dim value As Object = GetField(ctrl, name)
         Dim r As Rectangle = If(index.Length = 0, value, DirectCast(value, Array).GetValue(index))
         ClickAt(ctrl, r.X + r.Width \ 2, r.Y + r.Height \ 2)
     End Sub
-
-    Private Shared Function Field(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
-    End Function
 End Class

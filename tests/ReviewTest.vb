@@ -162,7 +162,7 @@ Public Class ReviewTest
     Private Sub OpenBasics(ByVal name As String, Optional ByVal nickname As String = "nick")
         CreateLearnerAndLogin(name, nickname)
         Dim menu As UserControl = Contents
-        Dim r As Rectangle = DirectCast(FieldOf(menu, "TraMenuBtnRect"), Rectangle())(0)
+        Dim r As Rectangle = DirectCast(GetField(menu, "TraMenuBtnRect"), Rectangle())(0)
         ClickAt(menu, r.X + r.Width \ 2, r.Y + r.Height \ 2)
         WaitFor(Function() TypeOf Contents Is cntTraning AndAlso Mode = "21")
         ' The right/wrong mark shows for 2.5 s and clicks wait 14 ticks after a question: shortened.
@@ -198,12 +198,6 @@ Public Class ReviewTest
         ClickAt(Tra, r.X + r.Width \ 2, r.Y + r.Height \ 2)
     End Sub
 
-    Private ReadOnly Property Tra As cntTraning
-        Get
-            Return DirectCast(Contents, cntTraning)
-        End Get
-    End Property
-
     Private ReadOnly Property Mode As String
         Get
             Return CStr(Value("TraMode"))
@@ -211,11 +205,7 @@ Public Class ReviewTest
     End Property
 
     Private Function Value(ByVal name As String) As Object
-        Return FieldOf(Tra, name)
-    End Function
-
-    Private Shared Function FieldOf(ByVal obj As Object, ByVal name As String) As Object
-        Return obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(obj)
+        Return GetField(Tra, name)
     End Function
 
     Private Function BrowserLines() As String()

@@ -177,50 +177,12 @@ Public Class VisualTest
         Assert.That(Field(Of Boolean())("TraCategoryCompleteSW_BOX")(5))
     End Sub
 
-    ' ---------------------------------------------------------------------------------------
-    ' Helpers: the training panel, its private state and rectangles (read by reflection).
-
-    Private ReadOnly Property Tra As cntTraning
-        Get
-            Return DirectCast(Contents, cntTraning)
-        End Get
-    End Property
-
     Private ReadOnly Property Player As AxWMPLib.AxWindowsMediaPlayer
         Get
             Return Tra.AxWindowsMediaPlayer1
         End Get
     End Property
 
-    Private Shared Function GetField(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
-    End Function
-
-    Private Function Field(Of T)(ByVal name As String) As T
-        Return DirectCast(GetField(Tra, name), T)
-    End Function
-
-    Private Function Rect(ByVal name As String, Optional ByVal index As Integer = -1) As Rectangle
-        Dim value As Object = GetField(Tra, name)
-        If index >= 0 Then Return DirectCast(value, Rectangle())(index)
-        Return DirectCast(value, Rectangle)
-    End Function
-
-    Private Sub ClickRect(ByVal name As String, Optional ByVal index As Integer = -1)
-        Dim r As Rectangle = Rect(name, index)
-        ClickAt(Tra, r.X + r.Width \ 2, r.Y + r.Height \ 2)
-    End Sub
-
-    Private Sub WaitMode(ByVal mode As String, Optional ByVal seconds As Double = 10)
-        WaitFor(Function() TypeOf Contents Is cntTraning AndAlso Tra.TraMode = mode, seconds)
-    End Sub
-
-    ''' <summary>Presses a course button of the menu: 0 Basics ("21"), 1 Visual ("71").</summary>
-    Private Sub ClickMenu(ByVal index As Integer)
-        Dim menu As cntMenu = DirectCast(Contents, cntMenu)
-        Dim r As Rectangle = DirectCast(GetField(menu, "TraMenuBtnRect"), Rectangle())(index)
-        ClickAt(menu, r.X + r.Width \ 2, r.Y + r.Height \ 2)
-    End Sub
 
     Private Sub OpenVisual(ByVal name As String)
         CreateLearnerAndLogin(name)
