@@ -128,7 +128,8 @@ Partial Public Class cntTraning
         Dim sc As New userDBUtil.StudyContents
         Dim info As New userDBUtil.StudyConttensInfo
         Dim maru As Integer = 0
-        sc.today = DateTime.Now
+        ' The calendar keeps one date-only entry a day, so the day is recorded without its time.
+        sc.today = DateTime.Today
         sc.studyItemGroup = group
         sc.studyItemDetail = detail
         sc.partNo = part
@@ -158,7 +159,7 @@ Partial Public Class cntTraning
         Dim learn As userDB.structLearn
 
         gUserDB.SetStudyDay(ContentsCode.Training, levels(TraCategoryInt - 1), -1, -1, -1, DateTime.Now)
-        gUserDB.SetCalendar(DateTime.Now)
+        gUserDB.SetCalendar(DateTime.Today)
         If Tra55compretSW = True Then
             gUserDB.OnStudyDayFlag(ContentsCode.Training, levels(TraCategoryInt - 1), -1, -1, -1, userDB.StudyDayFlag.Clear)
             learn = gUserDB.GetLearn()
@@ -207,7 +208,7 @@ Partial Public Class cntTraning
         End Select
         sc.partNo = -1
         sc.subPartNo = -1
-        sc.today = DateTime.Now
+        sc.today = DateTime.Today
         info.no = CInt(TraDB2str(Tra33qcnt, 13, 4))
         info.bAnswerd = (TraQaBox(0) = "○")
         sc.infoList = New ArrayList

@@ -53,6 +53,7 @@ Public Class BasicsTest
         Dim marks As String() = Field(Of String())("TraSeiHiBox")
         Assert.That(marks.Take(2), [Is].EqualTo({"×", "○"}))
         Assert.That(gUserDB.GetStudyDay(0, 0, 1, 1, 1).Date, [Is].EqualTo(Date.Today))
+        Assert.That(gUserDB.ReadCalendar(Date.Today, Date.Today).Count, [Is].EqualTo(1), "one calendar day")
         Assert.That(gUserDBUtil.GetAnsweredNum(0, 0, 1, 1, 1) + gUserDBUtil.GetIncorrectAnsweredNum(0, 0, 1, 1, 1), [Is].EqualTo(2))
         Assert.That(gUserDBUtil.GetIncorrectAnsweredNum(0, 0, 1, 1, 1), [Is].EqualTo(1))
 
