@@ -10,16 +10,6 @@ Imports System.Reflection
 Public Class AppliedTest
     Inherits ProgramTest
 
-    <SetUp>
-    Public Sub ShortClips()
-        AxWMPLib.AxWindowsMediaPlayer.NominalDuration = 0.2
-    End Sub
-
-    <TearDown>
-    Public Sub NominalClips()
-        AxWMPLib.AxWindowsMediaPlayer.NominalDuration = 1.0
-    End Sub
-
     <Test>
     Public Sub IdiomBandIsTypedRightAndWrongAndShownOnTheResultsAndTheMenu()
         Dim tra As cntTraning = OpenApplied()

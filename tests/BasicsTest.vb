@@ -10,19 +10,6 @@ Imports System.Reflection
 Public Class BasicsTest
     Inherits ProgramTest
 
-    Private savedDuration As Double
-
-    <SetUp>
-    Public Sub ShortClips()
-        savedDuration = AxWMPLib.AxWindowsMediaPlayer.NominalDuration
-        AxWMPLib.AxWindowsMediaPlayer.NominalDuration = 0.2
-    End Sub
-
-    <TearDown>
-    Public Sub RestoreClips()
-        AxWMPLib.AxWindowsMediaPlayer.NominalDuration = savedDuration
-    End Sub
-
     <Test>
     Public Sub VowelDrillRunsThroughCoachToResultAndAddsToMyFolder()
         OpenBasics("learner")

@@ -18,6 +18,8 @@ Public MustInherit Class ProgramTest
         IO.File.Delete(IO.Path.Combine("db", "user.db"))
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Selrano\jalremex", False)
         answers.Clear()
+        ' Clips last a fifth of a second: the player stand-in plays nothing.
+        AxWMPLib.AxWindowsMediaPlayer.NominalDuration = 0.2
         ' Module1's state starts as in a new process.
         gScrType = ScreenType.Title
         gCntType = scrContentsBase.ContentsType.Login

@@ -21,11 +21,6 @@ Public Class ReviewTest
         Environment.SetEnvironmentVariable("BROWSER_LOG", browserLog)
     End Sub
 
-    <TearDown>
-    Public Sub NominalClips()
-        AxWMPLib.AxWindowsMediaPlayer.NominalDuration = 1.0
-    End Sub
-
     <Test>
     Public Sub TenRightAnswersOpenTheNextLevelAndTheLastGivesStampTwo()
         OpenBasics("Taro")

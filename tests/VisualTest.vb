@@ -10,19 +10,6 @@ Imports System.Reflection
 Public Class VisualTest
     Inherits ProgramTest
 
-    Private savedDuration As Double
-
-    <SetUp>
-    Public Sub ShortClips()
-        savedDuration = AxWMPLib.AxWindowsMediaPlayer.NominalDuration
-        AxWMPLib.AxWindowsMediaPlayer.NominalDuration = 0.2
-    End Sub
-
-    <TearDown>
-    Public Sub RestoreClips()
-        AxWMPLib.AxWindowsMediaPlayer.NominalDuration = savedDuration
-    End Sub
-
     ''' <summary>
     ''' 71 → a lesson (742): its first clip plays by itself; the second is picked, paused,
     ''' resumed and sought with the knob, each clip counting once watched to its end. Return
