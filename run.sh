@@ -23,9 +23,8 @@ case "${1:-}" in
   test)
     dotnet build "$top/tests/jalremex.Tests.vbproj" -nologo -v q
     ranking
-    # The runner is copied beside the program, whose Application.StartupPath then holds db/.
-    cp -r "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/nunit.consolerunner/3.22.0/tools/. "$out"
-    cd "$out" && xvfb-run -a mono nunit3-console.exe jalremex.Tests.dll --inprocess --noresult ;;
+    runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.22.0/tools/nunit3-console.exe"
+    cd "$out" && xvfb-run -a mono "$runner" jalremex.Tests.dll --inprocess --noresult ;;
   start)
     dotnet build "$top/src/jalremex.vbproj" -nologo -v q
     ranking "$out/ranking-scores.txt"   # the scores sent are kept from run to run
