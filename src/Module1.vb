@@ -360,10 +360,12 @@ Module Module1
         hCurScreen.Controls.Remove(hPopup)
         hPopup.Dispose()
         popupBmp.Dispose()
-        ' The Close event fires once with popupParam, then the handler is cleared.
+        ' The handler is cleared, then the Close event fires once with popupParam, so a handler
+        ' that sets itself again during the event stays.
         If (hPopupEvent IsNot Nothing) Then
-            hPopupEvent.InvokeEvent(cmnPopupEvenArgs.StatusType.Close, popupParam)
+            Dim closing As cmnPopupEvent = hPopupEvent
             hPopupEvent = Nothing
+            closing.InvokeEvent(cmnPopupEvenArgs.StatusType.Close, popupParam)
         End If
     End Sub
     Public Sub SetContents(ByVal contents As scrContentsBase.ContentsType, Optional ByVal param As String = "")

@@ -168,7 +168,7 @@ Public Class LearnerTest
     End Sub
 
     <Test>
-    Public Sub LearnerFormKeepsTheSlotEmptyWithoutANameAndRefusesAnAgeInLetters()
+    Public Sub LearnerFormKeepsTheSlotEmptyWithoutANameAndRefusesAnAgeInLettersThenLogsIn()
         WaitFor(Function() TypeOf hPopupFrm Is frmUser AndAlso hPopupFrm.Visible)
         Dim first As Form = hPopupFrm
         Click(DirectCast(first, frmUser).btnOk)
@@ -186,6 +186,14 @@ Public Class LearnerTest
         Assert.That(boxTexts.Last(), Does.Contain("半角数値"))
         Assert.That(form.IsDisposed, [Is].False, "the form stays open for a correction")
         Assert.That(gUserDB.GetUser().name, [Is].Null)
+
+        ' The second form's close is reported too: its learner is logged in.
+        form.tbAge.Text = "30"
+        Answer(DialogResult.No)
+        Click(form.btnOk)
+        WaitFor(Function() TypeOf Contents Is cntMenu AndAlso IsLogin())
+        Assert.That(boxTexts.Last(), Does.Contain("残り利用可能時間"))
+        Assert.That(gUserDB.GetUser().name, [Is].EqualTo("Hanako"))
     End Sub
 
     <Test>
