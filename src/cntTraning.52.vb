@@ -1182,8 +1182,6 @@ Partial Public Class cntTraning
 
                             End If
                         End If
-
-                        Exit For
                 End Select
 
             Next 'For文

@@ -50,7 +50,7 @@ Public Class AppliedTest
     End Sub
 
     <Test>
-    Public Sub CasualRuleIsTypedThroughA3AndA4AfterTheGuide()
+    Public Sub CasualRuleIsTypedThroughA3AndA4AfterTheGuideAndListedInA6()
         Dim tra As cntTraning = OpenApplied()
         ClickIn(tra, "Tra21menuRect", 2)
         WaitMode(tra, "A1")
@@ -80,6 +80,19 @@ Public Class AppliedTest
         WaitMode(tra, "A5")
         Assert.That(GetField(tra, "Tra31subStr")(0), [Is].EqualTo(Date.Today.ToString("yyyy.MM.dd")))
         Assert.That(GetField(tra, "Tra31sub2Str")(0), [Is].EqualTo("1/5"))
+
+        ' In the list A6, the icons of the second answered row play and save that question.
+        ClickIn(tra, "Tra95subRect", 0, 0)
+        WaitMode(tra, "A6")
+        Dim icon As Rectangle = DirectCast(GetField(tra, "Tra35MyFolderIconRect"), Rectangle())(1)
+        Dim line As Rectangle = DirectCast(GetField(tra, "Tra35VoiceIconRect"), Rectangle())(1)
+        line.Offset(0, GetField(tra, "TraSclBarPos").Y)
+        Answer(DialogResult.OK)
+        ClickAt(tra, icon.X + icon.Width \ 2, line.Y + line.Height \ 2)
+        Dim saved As userDB.structMyFolder = gUserDB.ReadMyFolder()(0)
+        Assert.That({saved.studyItemGroup, saved.itemNo, saved.no}, [Is].EqualTo({4, 1, 2}))
+        ClickAt(tra, line.X + line.Width \ 2, line.Y + line.Height \ 2)
+        Assert.That(tra.AxWindowsMediaPlayer1.URL, [Is].EqualTo(GetField(tra, "TraDB2str")(1, 0, 0)))
     End Sub
 
     <Test>
