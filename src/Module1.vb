@@ -387,7 +387,7 @@ Module Module1
         prevScreen.screenType = ScreenType.ContentsBase
         prevScreen.contentsType = gCntType
 
-        If (CheckCongratulations()) Then Exit Sub
+        If (IsLogin() AndAlso CheckCongratulations()) Then Exit Sub
 
         gCntType = contents
         If gScrType = ScreenType.ContentsBase Then

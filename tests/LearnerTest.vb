@@ -271,22 +271,6 @@ Public Class LearnerTest
         gUserDB.SetUserNo(current)
     End Function
 
-    ''' <summary>
-    ''' Closes the window and starts the program again as a new process would, keeping user.db and
-    ''' the trial registry.
-    ''' </summary>
-    Private Sub Restart()
-        hMain.Close()
-        Pump(200)
-        gScrType = ScreenType.Title
-        gCntType = scrContentsBase.ContentsType.Login
-        hPopupFrm = Nothing
-        gLoginTime = Nothing
-        gTrialMsgLock = 0
-        Global.jalremex.My.MyProject.Forms.main.Show()
-        WaitFor(Function() gScrType = ScreenType.ContentsBase AndAlso TypeOf Contents Is cntLogin, 20)
-    End Sub
-
     ''' <summary>Stamps a trial start and a last run in both user.db and the registry, as UpdateDate writes them.</summary>
     Private Shared Sub SetTrialStamps(ByVal start As DateTime, ByVal lastRun As DateTime)
         Dim system As userDB.structSystem = gUserDB.GetSystem()

@@ -119,6 +119,22 @@ Public MustInherit Class ProgramTest
         WaitFor(Function() gCntType = scrContentsBase.ContentsType.Menu AndAlso IsLogin())
     End Sub
 
+    ''' <summary>
+    ''' Closes the window and starts the program again as a new process would, keeping user.db and
+    ''' the trial registry.
+    ''' </summary>
+    Protected Sub Restart()
+        hMain.Close()
+        Pump(200)
+        gScrType = ScreenType.Title
+        gCntType = scrContentsBase.ContentsType.Login
+        hPopupFrm = Nothing
+        gLoginTime = Nothing
+        gTrialMsgLock = 0
+        Global.jalremex.My.MyProject.Forms.main.Show()
+        WaitFor(Function() gScrType = ScreenType.ContentsBase AndAlso TypeOf Contents Is cntLogin, 20)
+    End Sub
+
     ''' <summary>The panel that the contents screen shows now (cntLogin, cntMenu, cntTraning, …).</summary>
     Protected ReadOnly Property Contents As UserControl
         Get

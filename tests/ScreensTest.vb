@@ -375,4 +375,27 @@ Public Class ScreensTest
         Click(Footer.btnGraduation)
         Assert.That(TypeOf Contents Is cntGraduation)
     End Sub
+
+    <Test>
+    Public Sub SevenStampsEarnedBeforeClosingGiveTheCeremonyOnlyAfterTheNextLogin()
+        CreateLearnerAndLogin("Hanako")
+        For i As Integer = 0 To 6
+            gUserDB.SetStamp(i, Date.Today)
+        Next
+        Restart()
+        Pump(300)
+        Assert.That(gScrType = ScreenType.ContentsBase AndAlso TypeOf Contents Is cntLogin, "the login screen comes first")
+        Assert.That(gUserDB.GetLearn().graduation, [Is].EqualTo(New Date()))
+
+        Answer(DialogResult.No)
+        Click(DirectCast(Contents, cntLogin).btnName1)
+        WaitFor(Function() gScrType = ScreenType.Congratulations)
+        DirectCast(hCurScreen, scrCongratulations).Timer1.Interval = 20
+        WaitFor(Function() gScrType = ScreenType.ContentsBase AndAlso TypeOf Contents Is cntGraduation)
+        Click(Footer.btnHome)
+        Click(Footer.btnLearnHistory)
+        Snapshot(DirectCast(Contents, cntLearnHistory))
+        Click(Footer.btnGraduation)
+        Assert.That(TypeOf Contents Is cntGraduation)
+    End Sub
 End Class
