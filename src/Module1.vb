@@ -352,6 +352,8 @@ Module Module1
         hPopupFrm.Show()
     End Sub
     Public Sub PopupClose()
+        ' The focus goes back to the screen's panel before the popup's controls are disposed.
+        If TypeOf hCurScreen Is scrContentsBase Then CType(hCurScreen, scrContentsBase).curPanel.Focus()
         hPopup.SetCloseTimer(10)
         hPopup.Controls.Remove(hPopupFrm)
         hPopupFrm.Dispose()

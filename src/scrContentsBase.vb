@@ -88,6 +88,8 @@ Public Class scrContentsBase
             curPanel.Width = 800
             curPanel.Height = 521
             plContents.Controls.Add(curPanel)
+            ' The new panel takes the focus that the old one held, so its keys reach it.
+            curPanel.Focus()
         End If
     End Sub
 

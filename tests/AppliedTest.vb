@@ -47,6 +47,16 @@ Public Class AppliedTest
         ClickAt(tra, GetField(tra, "Tra95ToMenuRect").X + 1, toSelect.Y + toSelect.Height \ 2)
         WaitMode(tra, "911")
         Assert.That(GetField(tra, "Tra31subStr")(1), [Is].EqualTo(today))
+
+        ' With the guide no longer shown, a new training panel takes the keys by itself.
+        tra = BackToApplied()
+        ClickIn(tra, "Tra21menuRect", 0)
+        WaitMode(tra, "911")
+        ClickIn(tra, "Tra31subRect", 1)
+        WaitMode(tra, "92")
+        ClickIn(tra, "Tra32StartMRect")
+        WaitMode(tra, "931")
+        Assert.That(tra.Focused)
     End Sub
 
     <Test>
@@ -64,6 +74,7 @@ Public Class AppliedTest
         ClickIn(tra, "Tra32StartMRect")                       ' the guide shows again
         ClickIn(OpenGuide(), "TraStartRect")
         WaitMode(tra, "A3")
+        Assert.That(tra.Focused, "the drill takes the keys once the guide has closed")
 
         TypeAnswer(tra, "gonna")                              ' "I'm (gonna) call you."
         Assert.That(gUserDB.GetAnswered(4, 0, -1, -1, 1, 1), [Is].EqualTo(2))
