@@ -90,7 +90,7 @@ Public Class ScreensTest
         Assert.That(gUserDB.GetUser().bgm, [Is].EqualTo(49))
 
         Click(setting.btnSample)
-        Assert.That(IO.File.ReadAllText(SoundLog), Does.Contain("LoadWave 4 ./kiTR/7BGM/2start.wav 0" & vbLf & "Play 4 0 0"), "the sample is loaded and played")
+        Assert.That(IO.File.ReadAllText(SoundLog), Does.Contain("LoadWave " & CInt(SoundBuffer.Bgm2) & " ./kiTR/7BGM/2start.wav 0" & vbLf & "Play " & CInt(SoundBuffer.Bgm2) & " 0 0"), "the sample is loaded and played")
 
         ' Job 9: the guide page is shipped where cntGuide looks for it (Mono's WebBrowser shows nothing).
         Click(Footer.btnGuide)

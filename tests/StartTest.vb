@@ -5,7 +5,7 @@ Public Class StartTest
 
     <Test>
     Public Sub TitleScreenGivesWayToLoginWithBothDatabasesOpen()
-        Assert.That(IO.File.ReadAllText(SoundLog), Does.Contain("LoadWave 3 ./kiTR/7BGM/1opening.wav 0" & vbLf & "Play 3 0 0"))
+        Assert.That(IO.File.ReadAllText(SoundLog), Does.Contain("LoadWave " & CInt(SoundBuffer.Bgm1) & " ./kiTR/7BGM/1opening.wav 0" & vbLf & "Play " & CInt(SoundBuffer.Bgm1) & " 0 0"))
         Dim login As cntLogin = DirectCast(Contents, cntLogin)
         Assert.That(Enumerable.Range(1, 4).Select(Function(n) login.Controls.Find("btnName" & n, True).Length).Sum(), [Is].EqualTo(4))
         Assert.That(gKitrDB.GetIdiomQuestionNum(-1), [Is].EqualTo(301))
