@@ -352,8 +352,9 @@ Module Module1
         hPopupFrm.Show()
     End Sub
     Public Sub PopupClose()
-        ' The focus goes back to the screen's panel before the popup's controls are disposed.
-        If TypeOf hCurScreen Is scrContentsBase Then CType(hCurScreen, scrContentsBase).curPanel.Focus()
+        ' A click on the popup makes it the main form's active control: that goes back to the
+        ' screen's panel, which takes the keys, before the popup is disposed.
+        If TypeOf hCurScreen Is scrContentsBase Then hMain.ActiveControl = CType(hCurScreen, scrContentsBase).curPanel
         hPopup.SetCloseTimer(10)
         hPopup.Controls.Remove(hPopupFrm)
         hPopupFrm.Dispose()

@@ -72,9 +72,12 @@ Public Class AppliedTest
         Pump(300)
         Assert.That(tra.TraMode, [Is].EqualTo("A2"))
         ClickIn(tra, "Tra32StartMRect")                       ' the guide shows again
-        ClickIn(OpenGuide(), "TraStartRect")
+        Dim guide As frmGuide = OpenGuide()
+        guide.Select()                                        ' as a click does: the main form's active control is the guide
+        ClickIn(guide, "TraStartRect")
         WaitMode(tra, "A3")
         Assert.That(tra.Focused, "the drill takes the keys once the guide has closed")
+        Assert.That(hMain.Contains(hMain.ActiveControl), "the main form's active control is not the disposed guide")
 
         TypeAnswer(tra, "gonna")                              ' "I'm (gonna) call you."
         Assert.That(gUserDB.GetAnswered(4, 0, -1, -1, 1, 1), [Is].EqualTo(2))
