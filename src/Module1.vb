@@ -113,6 +113,7 @@ Module Module1
         ' Reads the default http handler command, e.g. "C:\B\b.exe" -- "%1".
         Dim hReg As RegistryKey = Registry.ClassesRoot.OpenSubKey("http\shell\open\command")
         Dim s As String = hReg.GetValue("")
+        hReg.Close()
         If s.Length = 0 Then Return False
         ' A quoted path may contain spaces. The arguments start after the closing quote.
         If s.StartsWith("""") Then
@@ -125,7 +126,7 @@ Module Module1
             Dim strArray() As String = s.Split(" "c)
             'parse file names without spaces
             si.FileName = strArray(0)
-            si.Arguments = s.Substring(strArray(0).Length + 1)
+            If strArray.Length > 1 Then si.Arguments = s.Substring(strArray(0).Length + 1)
         End If
         si.WorkingDirectory = System.IO.Path.GetDirectoryName(si.FileName)
         ' %1 is replaced by the url. Otherwise the url is appended, separated by a space.
