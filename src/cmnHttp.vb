@@ -39,16 +39,18 @@ Public Class cmnHttp
         req.ContentLength = postData.Length
 
         '内容を書き込む
-        Dim reqStream As System.IO.Stream = req.GetRequestStream()
-        reqStream.Write(postData, 0, postData.Length)
-        reqStream.Close()
+        Using reqStream As System.IO.Stream = req.GetRequestStream()
+            reqStream.Write(postData, 0, postData.Length)
+        End Using
 
         '応答を受信する
-        Dim resp As System.Net.WebResponse = req.GetResponse()
-        Dim resStream As System.IO.Stream = resp.GetResponseStream()
-        Dim sr As New System.IO.StreamReader(resStream, utf8)
-        Dim redmine As String = sr.ReadToEnd()
-        sr.Close()
+        Dim redmine As String = ""
+        Using resp As System.Net.WebResponse = req.GetResponse()
+            Dim resStream As System.IO.Stream = resp.GetResponseStream()
+            Using sr As New System.IO.StreamReader(resStream, utf8)
+                redmine = sr.ReadToEnd()
+            End Using
+        End Using
 
         ' Any reply that contains "true" anywhere counts as success.
         If redmine Like "*true*" Then
