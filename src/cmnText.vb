@@ -86,9 +86,11 @@ Public Class cmnText
                         cRanges(0).Length = s.Length
                         sf.SetMeasurableCharacterRanges(cRanges)
 
+                        regions(0).Dispose()
                         regions = gOff.MeasureCharacterRanges(s, textFont, New Rectangle(0, 0, width, 1024), sf)
                         rect = regions(0).GetBounds(gOff)
                     End If
+                    regions(0).Dispose()
 
                     nDrawPosX = CType(nDrawPosX + (rect.Width + cWordSpace), Integer)
 
@@ -108,6 +110,7 @@ Public Class cmnText
         End If
         ' Empty text still gives one line: width 0 and height Font.Height.
         ret.Height = ret.Height + textFont.Height
+        sf.Dispose()
         Return ret
     End Function
 
@@ -190,10 +193,12 @@ Public Class cmnText
                             cRanges(0).Length = s.Length
                             sf.SetMeasurableCharacterRanges(cRanges)
 
+                            regions(0).Dispose()
                             regions = gOff.MeasureCharacterRanges(s, textFont, rect, sf)
                             rectd = regions(0).GetBounds(gOff)
                         End If
                     End If
+                    regions(0).Dispose()
 
                     If s.Length > 0 Then
                         gOff.DrawString(s, textFont, bh, nDrawPosX, nDrawPosY)
@@ -209,6 +214,8 @@ Public Class cmnText
             End If
         Next
 
+        brushRed.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
