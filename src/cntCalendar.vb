@@ -107,6 +107,11 @@ Public Class cntCalendar
                 e.Graphics.DrawImage(My.Resources.calendar_textGraduation, New RectangleF(cGraduationX, cGraduationY, My.Resources.calendar_textGraduation.Width, My.Resources.calendar_textGraduation.Height))
             End If
         End If
+
+        fontKaisu.Dispose()
+        fontNum.Dispose()
+        strBrush.Dispose()
+        strFormat.Dispose()
     End Sub
 
     Public WithEvents popupEventInstance As New cmnPopupEvent
@@ -243,6 +248,14 @@ Public Class cntCalendar
                 l += 1
             End If
         End While
+
+        fontYoubi.Dispose()
+        fontTitle.Dispose()
+        fontDay.Dispose()
+        fontTargetDay.Dispose()
+        fontNum.Dispose()
+        strBrush.Dispose()
+        strFormat.Dispose()
     End Sub
 
     Private Sub btnPrevMonth_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrevMonth.Click
