@@ -63,5 +63,9 @@ Public Class cntGraduation
         rctf = New RectangleF(cDateX, cDateY, cDateW, cDateH)
         ' The slash in the format prints the current culture's date separator, not always a slash.
         e.Graphics.DrawString(learn.graduation.ToString("yyyy/MM/dd"), strF12, sblBlack, rctf, strF)
+        strF.Dispose()
+        sblBlack.Dispose()
+        strF12.Dispose()
+        strF16.Dispose()
     End Sub
 End Class
