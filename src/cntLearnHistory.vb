@@ -231,6 +231,12 @@ Public Class cntLearnHistory
 
             n = n + 1
         Next
+        fontName.Dispose()
+        fontTime.Dispose()
+        fontTotalTime.Dispose()
+        fontScore.Dispose()
+        Brush.Dispose()
+        sf.Dispose()
     End Sub
 
     '各科目終了
