@@ -608,6 +608,18 @@ Public Class cntMenu
         ' Copies the part of the frame that covers the client area, starting at the control's
         ' top-left corner.
         g.DrawImage(bg, 0, 0, Me.ClientRectangle, GraphicsUnit.Pixel)
+
+        g_off.Dispose()
+        bg.Dispose()
+        TitleFont.Dispose()
+        BtnIconFont.Dispose()
+        pen.Dispose()
+        whiteBrush.Dispose()
+        blackBrush.Dispose()
+        grayBrush.Dispose()
+        fontInfo.Dispose()
+        sb.Dispose()
+        sf.Dispose()
     End Sub
 
     Private Sub cntMenu_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
