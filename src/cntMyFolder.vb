@@ -301,6 +301,10 @@ Public Class cntMyFolder
         End If
         rect = New Rectangle(frameRect.X, posY, frameRect.Width, frameRect.Height - sizeEng.Height)
         gOff.DrawString(textList.strJapanese, fontJp, brush, rect, format)
+        fontEn.Dispose()
+        fontJp.Dispose()
+        brush.Dispose()
+        format.Dispose()
     End Sub
 
     Private Sub LoadList(ByVal group As userDBUtil.MyFolderGroup, _
@@ -692,6 +696,10 @@ Public Class cntMyFolder
             rect = New Rectangle(0, posY, bmpList.Width, _
                                             269)
             e.Graphics.DrawImage(bmpList, cListX, cListY, rect, GraphicsUnit.Pixel)
+            gOff.Dispose()
+            font.Dispose()
+            brush.Dispose()
+            format.Dispose()
 
             ' Buttons move with the same offset as the bitmap slice, so each pair stays beside its
             ' row, 54 pixels apart starting from listBtnBaseY.
