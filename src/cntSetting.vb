@@ -47,6 +47,9 @@ Public Class cntSetting
 
         '名前+"さん"
         Dim sz As SizeF = e.Graphics.MeasureString(user.name, f, 200, fmt)
+        f.Dispose()
+        b.Dispose()
+        fmt.Dispose()
         ' The suffix image follows the measured name width plus a 4-pixel gap.
         e.Graphics.DrawImage(My.Resources.learnhistory_san, New RectangleF(cNameX + sz.Width + 4, 103, My.Resources.learnhistory_san.Width, My.Resources.learnhistory_san.Height))
 
