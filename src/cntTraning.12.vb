@@ -187,9 +187,9 @@ Partial Class cntTraning
 
         Next
 
-        For st = 0 To 50
-            Gi = TraRan.Next(ctr) : Threading.Thread.Sleep(1)
-            GG = TraRan.Next(ctr)
+        For st = 0 To Tra33syutudaiMax - 1
+            Gi = st : Threading.Thread.Sleep(1)
+            GG = st + TraRan.Next(ctr - st)
             For nn = 0 To 10
                 TraHairetuStr(nn) = ar(Gi, nn)
                 ar(Gi, nn) = ar(GG, nn)
