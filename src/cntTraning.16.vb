@@ -143,10 +143,12 @@ Partial Public Class cntTraning
                 Dim iconmark As System.Drawing.Bitmap = My.Resources._3_1_sakura_on
                 iconmark.MakeTransparent(Color.Yellow)
                 myGrph.DrawImage(iconmark, Tra31ListMarkRect(i))
+                iconmark.Dispose()
             Else
                 Dim iconmark As System.Drawing.Bitmap = My.Resources._3_1_sakura_off
                 iconmark.MakeTransparent(Color.Yellow)
                 myGrph.DrawImage(iconmark, Tra31ListMarkRect(i))
+                iconmark.Dispose()
             End If
         Next
 
@@ -168,6 +170,11 @@ Partial Public Class cntTraning
         Call scrContentsBase.PaintMenu(e, TraIndexStr)
 
         MyFont36.Dispose()
+        MyFont12.Dispose()
+        MyFont9.Dispose()
+        MyBrush3.Dispose()
+        MyBrush4.Dispose()
+        strFormat2.Dispose()
         strFormat.Dispose()
         MyPen.Dispose()
         MyBrush1.Dispose()
@@ -233,6 +240,9 @@ Partial Public Class cntTraning
 
         Call scrContentsBase.PaintMenu(e, TraIndexStr)
 
+        MyFont36.Dispose()
+        MyFont9_b.Dispose()
+        MyBrush2.Dispose()
         myBmp.Dispose()
         myGrph.Dispose()
 
@@ -461,7 +471,7 @@ Partial Public Class cntTraning
                         myGrph.DrawImage(MaruBmp, CInt(Tra33QRect(i).X + Tra33QRect(i).Width / 2 - MaruBmp.Width / 2), CInt(Tra33QRect(i).Y + Tra33QRect(i).Height / 2 - MaruBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
                     Case "×"
                         BatuBmp.MakeTransparent(System.Drawing.Color.Yellow)
-                        myGrph.DrawImage(BatuBmp, CInt(Tra33QRect(i).X + Tra33QRect(i).Width / 2 - BatuBmp.Width / 2), CInt(Tra33QRect(i).Y + Tra33QRect(i).Height / 2 - BatuBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
+                        myGrph.DrawImage(BatuBmp, CInt(Tra33QRect(i).X + Tra33QRect(i).Width / 2 - BatuBmp.Width / 2), CInt(Tra33QRect(i).Y + Tra33QRect(i).Height / 2 - BatuBmp.Height / 2), BatuBmp.Width, BatuBmp.Height)
                 End Select
             End If
         Next
@@ -474,6 +484,17 @@ Partial Public Class cntTraning
         Call scrContentsBase.PaintMenu(e, TraIndexStr)
 
         MyFont30.Dispose()
+        MyFont42.Dispose()
+        MyFont30_bu.Dispose()
+        MyFont18bu.Dispose()
+        MyFont9_b.Dispose()
+        MyBrush3.Dispose()
+        MyBrush4.Dispose()
+        MyBrush5.Dispose()
+        MyBrush6.Dispose()
+        MyBrush7.Dispose()
+        MyBrush8.Dispose()
+        strFormat2.Dispose()
         strFormat.Dispose()
         MyPen.Dispose()
         MyBrush1.Dispose()
@@ -554,6 +575,13 @@ Partial Public Class cntTraning
 
         Call scrContentsBase.PaintMenu(e, TraIndexStr)
 
+        MyFont12_b.Dispose()
+        MyFont36.Dispose()
+        MyFont9_b.Dispose()
+        MyBrush2.Dispose()
+        strFormat.Dispose()
+        targetbaseA.Dispose()
+        targetbaseV.Dispose()
         myBmp.Dispose()
         myGrph.Dispose()
 
