@@ -111,9 +111,11 @@ Partial Class cntTraning
         ' icons are drawn between them.
         gh3.DrawImage(TargetIcon, TraTargetIconBaseRect.X - TargetIcon.Width, TraTargetIconBaseRect.Y, _
             TargetIcon.Width, TargetIcon.Height)
+        TargetIcon.Dispose()
         TargetIcon = My.Resources.target_baseB
         gh3.DrawImage(TargetIcon, TraTargetIconBaseRect.X + TraTargetIconBaseRect.Width, TraTargetIconBaseRect.Y, _
             TargetIcon.Width, TargetIcon.Height)
+        TargetIcon.Dispose()
 
 
         Dim i As Integer
@@ -211,8 +213,20 @@ Partial Class cntTraning
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
         StrS20BF.Dispose()
+        StrS15BF.Dispose()
+        StrS15RF.Dispose()
+        StrS13ROF.Dispose()
+        StrS12BF.Dispose()
+        StrS9BF.Dispose()
         sft.Dispose()
+        sft2.Dispose()
         PenBK.Dispose()
+        StrLGY.Dispose()
+        StrLGN.Dispose()
+        StrPK.Dispose()
+        StrCY.Dispose()
+        StrOR.Dispose()
+        StrR.Dispose()
         StrW.Dispose()
         StrBK.Dispose()
         AnsBmp.Dispose()
@@ -265,11 +279,13 @@ Partial Class cntTraning
 
         gh3.DrawImage(TargetIcon, TraTargetIconBaseRect.X - TargetIcon.Width, TraTargetIconBaseRect.Y, _
             TargetIcon.Width, TargetIcon.Height)
+        TargetIcon.Dispose()
 
         TargetIcon = My.Resources.target_baseB
 
         gh3.DrawImage(TargetIcon, TraTargetIconBaseRect.X + TraTargetIconBaseRect.Width, TraTargetIconBaseRect.Y, _
             TargetIcon.Width, TargetIcon.Height)
+        TargetIcon.Dispose()
 
         For i = 0 To TraTargetIconCnt - 1
             gh3.DrawImage(TraTargetIconBMP(i), TraTargetIconRect(i))
@@ -312,6 +328,10 @@ Partial Class cntTraning
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
         StrS12BF.Dispose()
+        StrS12RF.Dispose()
+        StrS9BF.Dispose()
+        StrBK.Dispose()
+        sft.Dispose()
         AnsBmp.Dispose()
         gh3.Dispose()
     End Sub
@@ -467,9 +487,8 @@ Partial Class cntTraning
         Next i
 
 
-        ' Only entries 0 to 9 are counted, so TraSeiHiBox must hold at least ten entries. Rows
-        ' after the tenth never add to the score.
-        For i = 0 To 9
+        ' Entries 0 to Tra33syutudaiMax - 1 are counted, one per row shown above.
+        For i = 0 To Tra33syutudaiMax - 1
             If TraSeiHiBox(i) = "○" Then Solicnt += 1
         Next
 
@@ -528,6 +547,12 @@ Partial Class cntTraning
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
         StrS16BF.Dispose()
+        StrS12RMGF.Dispose()
+        StrS9BF.Dispose()
+        StrS12BF.Dispose()
+        StrS15BF.Dispose()
+        StrBK.Dispose()
+        sft.Dispose()
         StrS13ROF.Dispose()
         StrS10RF.Dispose()
         StrS10ROF.Dispose()
