@@ -582,6 +582,8 @@ Partial Public Class cntTraning
         ' With StringAlignment.Far, the name is right-aligned so that it ends at x = 520, whatever
         ' its length.
         MG.DrawString(TraUserNameStr, TtlFont, Brushes.Black, 520, 178, strFormat)
+        TtlFont.Dispose()
+        strFormat.Dispose()
 
         'バックバッファを表示デバイスにコピー
         ecv.DrawImage(ImageBuffer, 0, 0, Me.ClientRectangle, GraphicsUnit.Pixel)
