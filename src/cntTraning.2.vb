@@ -105,19 +105,25 @@ Partial Public Class cntTraning
                             End If
                         End If
                         If Tra93BoxStr(TraiKeyPos) = "." Then
-                            TraiKeyPos += 1
+                            TraiKeyPos -= 1
+                            If TraiKeyPos <= 0 Then
+                                TraiKeyPos = 0
+                            End If
+                        End If
+                        If Tra93BoxStr(TraiKeyPos) = "," Then
+                            TraiKeyPos -= 1
                             If TraiKeyPos <= 0 Then
                                 TraiKeyPos = 0
                             End If
                         End If
                         If Tra93BoxStr(TraiKeyPos) = "!" Then
-                            TraiKeyPos += 1
+                            TraiKeyPos -= 1
                             If TraiKeyPos <= 0 Then
                                 TraiKeyPos = 0
                             End If
                         End If
                         If Tra93BoxStr(TraiKeyPos) = "?" Then
-                            TraiKeyPos += 1
+                            TraiKeyPos -= 1
                             If TraiKeyPos <= 0 Then
                                 TraiKeyPos = 0
                             End If
@@ -318,15 +324,15 @@ Partial Public Class cntTraning
                         PlaySound(SEWavFolderStr & "12typing1.wav", SoundBuffer.Se1, False, -1)
                     Case Keys.Back
                         If TraiKeyPos = TraiKeyMax - 1 Then
-                            If Tra93BoxStr(TraiKeyPos) = "■" Then
-                                Tra93BoxStr(TraiKeyPos) = "■"
+                            If TraQBoxStr(TraiKeyPos) = "■" Then
+                                TraQBoxStr(TraiKeyPos) = "■"
                                 TraiKeyPos -= 1
 
                             Else
-                                Tra93BoxStr(TraiKeyPos) = "■"
+                                TraQBoxStr(TraiKeyPos) = "■"
                             End If
                         Else
-                            Tra93BoxStr(TraiKeyPos) = "■"
+                            TraQBoxStr(TraiKeyPos) = "■"
                             TraiKeyPos -= 1
                         End If
                         If TraiKeyPos <= 0 Then
