@@ -478,7 +478,7 @@ L0:
         ' The cue plays before the prompt file is checked, so it sounds even when the prompt is
         ' missing.
         PlaySound(SEWavFolderStr & "4que.wav", Module1.SoundBuffer.Se1, False, -1)              '質問開始音
-        ' When the file is missing, URL is left unchanged and the player keeps the previous
+        ' When the file is missing, URL is cleared so the player does not keep the previous
         ' question's file.
         If My.Computer.FileSystem.FileExists(TraVoiceTmp) Then
 
@@ -492,6 +492,7 @@ L0:
             If Debug3SW Then
                 MsgBox(TraVoiceTmp & vbCrLf & "ファイルが見つかりません。")
             End If
+            AxWindowsMediaPlayer1.URL = ""
             TraPlaySW = False                                                   '再生中・一時停止中監視用・・・・再生なし
         End If
 
