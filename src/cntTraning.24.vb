@@ -529,6 +529,7 @@ Partial Public Class cntTraning
                 stamp.MakeTransparent(Color.Yellow)  '色を設定
                 Gra.DrawImage(stamp, Tra31ListMarkRect(CouI))
             End If
+            stamp.Dispose()
         Next
 
         Gra.DrawImage(Tra51LvMeterBMP, Tra51LvMeterRect)
@@ -544,6 +545,12 @@ Partial Public Class cntTraning
         ' The menu is painted after the copy so it sits on top of the frame.
         scrContentsBase.PaintMenu(e, TraIndexStr)
         SF1.Dispose()
+        SF2.Dispose()
+        Font20.Dispose()
+        Font10.Dispose()
+        Font9.Dispose()
+        Gbrush.Dispose()
+        Gbrush2.Dispose()
         myPen.Dispose()
         Wbrush.Dispose()
         pbga.Dispose()
@@ -577,6 +584,8 @@ Partial Public Class cntTraning
         sGrph.DrawImage(BackWorkBmp, 0, 0, Me.ClientRectangle, GraphicsUnit.Pixel)
         sGrph.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
+        Font9.Dispose()
+        pbga.Dispose()
         BackWorkBmp.Dispose()
         Gra.Dispose()
     End Sub
