@@ -283,13 +283,24 @@ Partial Public Class cntTraning
 
         'メモリの解放
         fontTuginokoto.Dispose()
+        fontQa1.Dispose()
+        fontQalbl.Dispose()
+        fontTuginokoto2.Dispose()
+        fontCnt1.Dispose()
 
         sf.Dispose()
+        sf2.Dispose()
 
         SCLpen.Dispose()
 
         brushG.Dispose()
         brushA.Dispose()
+        brushB.Dispose()
+        brushC.Dispose()
+        brushD.Dispose()
+        brushE.Dispose()
+        brushF.Dispose()
+        brushH.Dispose()
         memBmp.Dispose()
         gP.Dispose()
 
@@ -335,6 +346,10 @@ Partial Public Class cntTraning
 
         Call scrContentsBase.PaintMenu(e, TraIndexStr)
 
+        fontTuginokoto2.Dispose()
+        fontTuginoLBL.Dispose()
+        brushG.Dispose()
+        sf.Dispose()
         memBmp.Dispose()
         gP.Dispose()
 
@@ -520,6 +535,12 @@ Partial Public Class cntTraning
         fontTinginoR.Dispose()
 
         fontTuginokoto.Dispose()
+        fontQalbl.Dispose()
+        fontQC2.Dispose()
+        fontTuginokoto2.Dispose()
+        fontTuginokotoLBL.Dispose()
+        brushG.Dispose()
+        sf.Dispose()
         memBmp.Dispose()
 
         gP.Dispose()
