@@ -186,6 +186,7 @@ OutLine:
             Me.AxWindowsMediaPlayer1.Ctlcontrols.stop()
         Else
             If Debug3SW = True Then MsgBox(TraVoiceTmp & vbCrLf & "ファイルが見つかりません。")
+            Me.AxWindowsMediaPlayer1.URL = ""
             ' Without a file the flag is cleared, but the rest of the setup still runs so the
             ' question and choices are shown.
             TraPlaySW = False
@@ -637,6 +638,8 @@ Err: '
 
         bmp.Dispose()
         g.Dispose()
+        fontCodeStr.Dispose()
+        sf.Dispose()
     End Sub
 
     '5-7 修了証書
