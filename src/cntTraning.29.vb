@@ -465,6 +465,10 @@ Partial Public Class cntTraning
         ' to avoid building up GDI handles.
         myImage.Dispose()
         BackG.Dispose()
+        mFnt.Dispose()
+        lgFnt.Dispose()
+        sbrush.Dispose()
+        sf.Dispose()
     End Sub
 #End Region
 
