@@ -274,7 +274,7 @@ Partial Public Class cntTraning
                 Call inSwichTra50_MouseDown()
             Case "542"
                 Call inSwichTra50_MouseDown()
-            Case "641", "642", "65"
+            Case "641", "65"
                 If AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsTransitioning Then
                     Exit Sub
                 ElseIf AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsReady Then
@@ -282,9 +282,9 @@ Partial Public Class cntTraning
                 ElseIf AxWindowsMediaPlayer1.playState = WMPLib.WMPPlayState.wmppsPlaying Then
                     Exit Sub
                 End If
-                Call inSwichTra50_MouseDown()
+                Call inSwichTra60_MouseDown()
             Case "642"
-                Call inSwichTra50_MouseDown()
+                Call inSwichTra60_MouseDown()
             Case "742"
                 Call inSwichTra70_MouseDown()
             Case "93", "931", "932", "94", "96"
@@ -326,7 +326,7 @@ Partial Public Class cntTraning
         Dim SclBasY1 As Integer
         Dim srcPage As Integer
         Select Case TraMode
-            Case "35", "45", "55", "96", "A6", "B6"
+            Case "35", "45", "55", "65", "96", "A6", "B6"
                 ' SclBasY2 is the top of the thumb's travel, just below the top piece of the
                 ' track. SclBasY1 is the bottom of its travel, above the bottom piece, minus the
                 ' thumb height.
