@@ -293,7 +293,7 @@ Partial Public Class cntTraning
                         ds.DrawImage(MaruBmp, CInt(Tra33QRect(i).X + ((Tra33QRect(i).Width / 2) - (MaruBmp.Width / 2))), CInt(Tra33QRect(i).Y + ((Tra33QRect(i).Height / 2) - (MaruBmp.Height / 2))), MaruBmp.Width, MaruBmp.Height)
                     Case "×"
                         BatuBmp.MakeTransparent(System.Drawing.Color.Yellow)
-                        ds.DrawImage(BatuBmp, CInt(Tra33QRect(i).X + ((Tra33QRect(i).Width / 2) - (BatuBmp.Width / 2))), CInt(Tra33QRect(i).Y + ((Tra33QRect(i).Height / 2) - (BatuBmp.Height / 2))), MaruBmp.Width, MaruBmp.Height)
+                        ds.DrawImage(BatuBmp, CInt(Tra33QRect(i).X + ((Tra33QRect(i).Width / 2) - (BatuBmp.Width / 2))), CInt(Tra33QRect(i).Y + ((Tra33QRect(i).Height / 2) - (BatuBmp.Height / 2))), BatuBmp.Width, BatuBmp.Height)
                 End Select
 
             End If
@@ -309,6 +309,18 @@ Partial Public Class cntTraning
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
         myFont62.Dispose()
+        myFont.Dispose()
+        myFont2.Dispose()
+        myFont3.Dispose()
+        myFont5.Dispose()
+        myFont35.Dispose()
+        myBrush3.Dispose()
+        myBrush4.Dispose()
+        myBrush5.Dispose()
+        myBrush6.Dispose()
+        myBrush7.Dispose()
+        myBrush8.Dispose()
+        sf2.Dispose()
         sf.Dispose()
         myPen.Dispose()
         myBrush.Dispose()
@@ -374,6 +386,11 @@ Partial Public Class cntTraning
 
         myimage.Dispose()
         ds.Dispose()
+        myFont.Dispose()
+        myFont3.Dispose()
+        myBrush2.Dispose()
+        sf.Dispose()
+        sf2.Dispose()
     End Sub
 
     ''' <summary>
