@@ -518,9 +518,10 @@ Partial Public Class cntTraning
             AxWindowsMediaPlayer1.Ctlcontrols.stop()
         Else
             If Debug3SW = True Then MsgBox(TraVoiceTmp & vbNewLine & "ファイルが見つかりません。")
-            ' A missing recording clears TraPlaySW. The player URL is not changed, and the play()
-            ' below still runs.
+            ' A missing recording clears TraPlaySW and the player URL, so the play() below has
+            ' nothing to play.
             TraPlaySW = False
+            AxWindowsMediaPlayer1.URL = ""
         End If
 
         TraTrackValue = 0
