@@ -149,16 +149,15 @@ Partial Public Class cntTraning
 
         Tra63QcntInt = Tra63QcntInt + 1
 
+        ' Keeps the count at most 9999. The comparison below uses the count after the cap.
+        If Tra63QcntInt >= 9999 Then
+            Tra63QcntInt = 9999
+        End If
+
         '---スコア変更---
 
         If TraHiscoerInt <= Tra63QcntInt Then
             TraHiscoerInt = Tra63QcntInt
-        End If
-
-        ' Keeps the count at most 9999. The comparison above uses the count as it was just before
-        ' the cap.
-        If Tra63QcntInt >= 9999 Then
-            Tra63QcntInt = 9999
         End If
 
 
@@ -202,6 +201,8 @@ Partial Public Class cntTraning
         ' every paint.
         ImagBuf.Dispose()
         g2.Dispose()
+        fontFamily.Dispose()
+        sf.Dispose()
 
     End Sub
 
@@ -269,7 +270,7 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources._3_1_list_3_def
                         Tra31ListBmp(4) = My.Resources._3_1_list_4_def
                         Tra31ListBmp(5) = My.Resources._4_1_list_1_def
-                        Tra31ListBmp(0) = My.Resources._4_1_list_2_def
+                        Tra31ListBmp(6) = My.Resources._4_1_list_2_def
                         Tra31ListBmp(1) = My.Resources._3_1_list_1_ent
                         Tra31ListBmp(0) = My.Resources._3_1_list_1_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
@@ -292,7 +293,7 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources._3_1_list_3_def
                         Tra31ListBmp(4) = My.Resources._3_1_list_4_def
                         Tra31ListBmp(5) = My.Resources._4_1_list_1_def
-                        Tra31ListBmp(0) = My.Resources._4_1_list_2_def
+                        Tra31ListBmp(6) = My.Resources._4_1_list_2_def
                         Tra31ListBmp(2) = My.Resources._3_1_list_2_ent
                         Tra31ListBmp(0) = My.Resources._3_1_list_2_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
@@ -313,7 +314,7 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources._3_1_list_3_def
                         Tra31ListBmp(4) = My.Resources._3_1_list_4_def
                         Tra31ListBmp(5) = My.Resources._4_1_list_1_def
-                        Tra31ListBmp(0) = My.Resources._4_1_list_2_def
+                        Tra31ListBmp(6) = My.Resources._4_1_list_2_def
                         Tra31ListBmp(3) = My.Resources._3_1_list_3_ent
                         Tra31ListBmp(0) = My.Resources._3_1_list_3_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
@@ -334,7 +335,7 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources._3_1_list_3_def
                         Tra31ListBmp(4) = My.Resources._3_1_list_4_def
                         Tra31ListBmp(5) = My.Resources._4_1_list_1_def
-                        Tra31ListBmp(0) = My.Resources._4_1_list_2_def
+                        Tra31ListBmp(6) = My.Resources._4_1_list_2_def
                         Tra31ListBmp(4) = My.Resources._3_1_list_4_ent
                         Tra31ListBmp(0) = My.Resources._3_1_list_4_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
@@ -356,7 +357,7 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources._3_1_list_3_def
                         Tra31ListBmp(4) = My.Resources._3_1_list_4_def
                         Tra31ListBmp(5) = My.Resources._4_1_list_1_def
-                        Tra31ListBmp(0) = My.Resources._4_1_list_2_def
+                        Tra31ListBmp(6) = My.Resources._4_1_list_2_def
                         Tra31ListBmp(5) = My.Resources._4_1_list_1_ent
                         Tra31ListBmp(0) = My.Resources._4_1_list_1_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
@@ -377,7 +378,7 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources._3_1_list_3_def
                         Tra31ListBmp(4) = My.Resources._3_1_list_4_def
                         Tra31ListBmp(5) = My.Resources._4_1_list_1_def
-                        Tra31ListBmp(0) = My.Resources._4_1_list_2_def
+                        Tra31ListBmp(6) = My.Resources._4_1_list_2_def
                         Tra31ListBmp(6) = My.Resources._4_1_list_2_ent
                         Tra31ListBmp(0) = My.Resources._4_1_list_2_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
