@@ -180,12 +180,10 @@ Partial Public Class cntTraning
                     End If
                     'プログレス値を取得
                     If (AxWindowsMediaPlayer1.currentMedia.duration > 0) Then
-                        int_2 = Me.TraVideoPlogBtnRect.X - Me.TraVideoPlogRect.X
-                        ' Pixels per second is rounded to a whole number before the division. For
-                        ' example, a 300-pixel bar and 200 seconds give 1.5, which rounds to 2, so
-                        ' a knob offset of 100 gives 50. With a 300-pixel bar and 150 seconds, the
-                        ' ratio is exactly 2 and the result is the same.
-                        Me.TraPlogValue = CInt(int_2 / CInt(TraVideoPlogRect.Width / AxWindowsMediaPlayer1.currentMedia.duration))
+                        int_2 = Me.TraVideoPlogBtnRect.X + Me.TraVideoPlogBtnRect.Width / 2 - Me.TraVideoPlogRect.X
+                        ' The knob centre's offset is scaled by the duration over the bar width. For
+                        ' example, a 300-pixel bar and 200 seconds give 67 for an offset of 100.
+                        Me.TraPlogValue = CInt(int_2 * AxWindowsMediaPlayer1.currentMedia.duration / TraVideoPlogRect.Width)
                     End If
                     Call Me.Invalidate()
 
@@ -470,12 +468,14 @@ Partial Public Class cntTraning
                 bmpsakura = My.Resources._3_1_sakura_on
                 bmpsakura.MakeTransparent(Color.Yellow)
                 bufGraph.DrawImage(bmpsakura, Me.Tra31ListMarkRect(ii))
+                bmpsakura.Dispose()
 
             Else
                 Dim bmpsakura As Bitmap
                 bmpsakura = My.Resources._3_1_sakura_off
                 bmpsakura.MakeTransparent(Color.Yellow)
                 bufGraph.DrawImage(bmpsakura, Me.Tra31ListMarkRect(ii))
+                bmpsakura.Dispose()
             End If
         Next
 
@@ -496,6 +496,11 @@ Partial Public Class cntTraning
         penGose.Dispose()
         WhiteBrush.Dispose()
         blackBrush.Dispose()
+        mplusfont.Dispose()
+        mplusfont2.Dispose()
+        GrayBrush.Dispose()
+        GreenBrush.Dispose()
+        myStringFormat4.Dispose()
         BufBmp.Dispose()
         bufGraph.Dispose()
 
@@ -533,6 +538,7 @@ Partial Public Class cntTraning
         bmpTarget = My.Resources.target_baseB
         ' The target base is drawn at its own size, just to the right of TraTargetIconBaseRect.
         bufGraph.DrawImage(bmpTarget, Me.TraTargetIconBaseRect.X + Me.TraTargetIconBaseRect.Width, Me.TraTargetIconBaseRect.Y, bmpTarget.Width, bmpTarget.Height)
+        bmpTarget.Dispose()
         For ii = 0 To Me.TraTargetIconCnt - 1
             bufGraph.DrawImage(TraTargetIconBMP(ii), Me.TraTargetIconRect(ii))
         Next
@@ -571,6 +577,10 @@ Partial Public Class cntTraning
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
         mplusfont.Dispose()
+        mplusfont2.Dispose()
+        mplusfont3.Dispose()
+        blackBrush.Dispose()
+        myStringFormat2.Dispose()
         BufBmp.Dispose()
         bufGraph.Dispose()
     End Sub
