@@ -183,6 +183,8 @@ Partial Public Class cntTraning
 
         bufferBitmap.Dispose()
         bufferGraphics.Dispose()
+        drawFont.Dispose()
+        drawFormat.Dispose()
     End Sub
 #End Region
 
@@ -288,6 +290,9 @@ Partial Public Class cntTraning
         Pen.Dispose()
         sb_White1.Dispose()
         sb_Black1.Dispose()
+        sb_Black2.Dispose()
+        f_level.Dispose()
+        f_point.Dispose()
         bufferBitmap.Dispose()
         bufferGraphics.Dispose()
 
