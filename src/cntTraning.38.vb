@@ -593,13 +593,13 @@ Partial Public Class cntTraning
                                     Case Is > Tra33syutudaiMax - 1
                                         TraMaruNoInt = TraMaruNoInt + 1
                                         If TraCategoryInt = 1 Then
-                                            If TraCategoryInt > 14 Then
-                                                TraCategoryInt = 14
+                                            If TraMaruNoInt > 14 Then
+                                                TraMaruNoInt = 14
                                                 Tra94endSW = True
                                             End If
                                         Else
-                                            If TraCategoryInt > 8 Then
-                                                TraCategoryInt = 8
+                                            If TraMaruNoInt > 8 Then
+                                                TraMaruNoInt = 8
                                                 Tra94endSW = True
                                             End If
                                         End If
@@ -730,7 +730,6 @@ Partial Public Class cntTraning
                                 ' registered, and any other value as a failure.
                                 If retMy = 1 Then
                                     MsgBox(TraDB2str(Tra33qcnt, 1, 0) & ControlChars.CrLf & "をマイフォルダに登録しました", MsgBoxStyle.OkOnly, TraDialogTitle)
-                                    gUserDB.AddMyFolder(gusrFolder)
                                 ElseIf retMy = 2 Then
                                     MsgBox(TraDB2str(Tra33qcnt, 1, 0) & ControlChars.CrLf & "はすでに登録されています", MsgBoxStyle.OkOnly, TraDialogTitle)
                                 Else
@@ -841,12 +840,12 @@ Partial Public Class cntTraning
                                         ' ModeSet93.
                                         TraMaruNoInt = TraMaruNoInt + 1
                                         If TraCategoryInt = 1 Then
-                                            If TraCategoryInt > 14 Then
-                                                TraCategoryInt = 14
+                                            If TraMaruNoInt > 14 Then
+                                                TraMaruNoInt = 14
                                             End If
                                         Else
-                                            If TraCategoryInt > 8 Then
-                                                TraCategoryInt = 8
+                                            If TraMaruNoInt > 8 Then
+                                                TraMaruNoInt = 8
                                             End If
                                         End If
 
@@ -1278,7 +1277,6 @@ Partial Public Class cntTraning
                                             retMy1 = gUserDB.AddMyFolder(gusrFolder1)
                                             If retMy1 = 1 Then
                                                 MsgBox(TraDB2str(i, 1, 0) & ControlChars.CrLf & "をマイフォルダに登録しました", MsgBoxStyle.OkOnly, TraDialogTitle)
-                                                gUserDB.AddMyFolder(gusrFolder1)
                                             ElseIf retMy1 = 2 Then
                                                 MsgBox(TraDB2str(i, 1, 0) & ControlChars.CrLf & "はすでに登録されています", MsgBoxStyle.OkOnly, TraDialogTitle)
                                             Else
