@@ -507,7 +507,7 @@ Partial Public Class cntTraning
                                     Tra31subBMP(3) = My.Resources._9_5_maruD_ovr
                                 Else
 
-                                    Tra31subBMP(3) = My.Resources._9_5_2maruH_I_def
+                                    Tra31subBMP(3) = My.Resources._9_5_2maruH_I_ovr
                                 End If
                             Case Tra95subRect(0, 2).Y To Tra95subRect(0, 2).Y + Tra95subRect(0, 2).Height
                                 If TraCategoryInt = 1 Then
@@ -537,7 +537,7 @@ Partial Public Class cntTraning
                                 Else
                                     Tra31subBMP(1) = My.Resources._9_5_2maruB_ovr
                                 End If
-                            Case Tra95subRect(1, 1).Y To Tra95subRect(1, 1).Y + Tra95subRect(1, 2).Height
+                            Case Tra95subRect(1, 1).Y To Tra95subRect(1, 1).Y + Tra95subRect(1, 1).Height
                                 If TraCategoryInt = 1 Then
                                     Tra31subBMP(4) = My.Resources._9_5_maruE_F_ovr
                                 Else
@@ -604,7 +604,7 @@ Partial Public Class cntTraning
                 Select Case pos.X
                     Case Tra93NextQRect.X To Tra93NextQRect.X + Tra93NextQRect.Width
                         Select Case pos.Y
-                            Case Tra93NextQRect.Y To Tra95ToMenuRect.Y + Tra93NextQRect.Height
+                            Case Tra93NextQRect.Y To Tra93NextQRect.Y + Tra93NextQRect.Height
                                 Tra93NextQBmp = My.Resources._3_4_2_return_ovr
 
 
