@@ -222,13 +222,19 @@ Partial Public Class cntTraning
 
 
         sf1.Alignment = StringAlignment.Center
+        g.DrawImage(imageBuff, 0, 0)
         HiscoerFont.Dispose()
+        QaBoxFont.Dispose()
+        MenuFont.Dispose()
         sf1.Dispose()
+        sf2.Dispose()
         Pen.Dispose()
         FrontBrush.Dispose()
         BackBrush.Dispose()
-        imageBuff.Dispose()
+        BackBrush1.Dispose()
+        BtnBrush1.Dispose()
         gBuff.Dispose()
+        imageBuff.Dispose()
     End Sub
     ''' <summary>
     ''' Background erasing is turned off to avoid flicker. This means every paint path must cover
