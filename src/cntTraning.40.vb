@@ -123,10 +123,12 @@ Partial Public Class cntTraning
                 Dim MarkBMP As Bitmap = My.Resources._3_1_sakura_on
                 MarkBMP.MakeTransparent(Color.Yellow) ' 透明色に指定する色
                 GBoxg.DrawImage(MarkBMP, Tra31ListMarkRect(i))
+                MarkBMP.Dispose()
             Else
                 Dim MarkBMP As Bitmap = My.Resources._3_1_sakura_off
                 MarkBMP.MakeTransparent(Color.Yellow) ' 透明色に指定する色
                 GBoxg.DrawImage(MarkBMP, Tra31ListMarkRect(i))
+                MarkBMP.Dispose()
             End If
         Next
 
@@ -137,11 +139,16 @@ Partial Public Class cntTraning
         g.DrawImage(bit, 0, 0, ClientRectangle, GraphicsUnit.Pixel)
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
+        SmallFont.Dispose()
+        bigFont.Dispose()
         bidbigFont.Dispose()
         CsFmt.Dispose()
+        LcFmt.Dispose()
         Pen01.Dispose()
         fBrush.Dispose()
         bBrush.Dispose()
+        nbBrush.Dispose()
+        nrBrush.Dispose()
         bit.Dispose()
         GBoxg.Dispose()
     End Sub
@@ -177,6 +184,8 @@ Partial Public Class cntTraning
         g.DrawImage(bit, 0, 0, ClientRectangle, GraphicsUnit.Pixel)
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
+        bigFont.Dispose()
+        fBrush.Dispose()
         bit.Dispose()
         GBoxg.Dispose()
     End Sub
@@ -374,7 +383,7 @@ Partial Public Class cntTraning
 
 
                     BatuBmp.MakeTransparent(Color.Yellow)
-                    GBoxg.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), CInt(Me.Height / 2 - BatuBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
+                    GBoxg.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), CInt(Me.Height / 2 - BatuBmp.Height / 2), BatuBmp.Width, BatuBmp.Height)
             End Select
         End If
 
@@ -382,11 +391,28 @@ Partial Public Class cntTraning
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
+        bigFont.Dispose()
+        MarubigFont.Dispose()
+        LitFont.Dispose()
         NormFont.Dispose()
+        UnderLineNormFont.Dispose()
+        qFont.Dispose()
+        qsmlFont.Dispose()
         CsFmt.Dispose()
+        LcFmt.Dispose()
         Pen01.Dispose()
+        PenWH.Dispose()
+        PenGray.Dispose()
+        PenRect.Dispose()
         fBrush.Dispose()
         bBrush.Dispose()
+        nbBrush.Dispose()
+        nrBrush.Dispose()
+        rbBrush.Dispose()
+        pinkBrush.Dispose()
+        aquaBrush.Dispose()
+        ROrangeBrush.Dispose()
+        rgBrush.Dispose()
         bit.Dispose()
         GBoxg.Dispose()
     End Sub
