@@ -163,7 +163,7 @@ Partial Public Class cntTraning
                 Case "×"
                     'バツ画像の透過処理
                     BatuBmp.MakeTransparent(Color.Yellow)
-                    g2.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), CInt(Me.Height / 2 - BatuBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
+                    g2.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), CInt(Me.Height / 2 - BatuBmp.Height / 2), BatuBmp.Width, BatuBmp.Height)
             End Select
         End If
 
@@ -173,6 +173,23 @@ Partial Public Class cntTraning
         ' of the buffered image.
         scrContentsBase.PaintMenu(e, TraIndexStr)
         sss.Dispose()
+        Q1stmyfont.Dispose()
+        Q2stmyfont.Dispose()
+        ksmallmyfont.Dispose()
+        Key1stmyfont.Dispose()
+        Ans1stmyfont.Dispose()
+        smallmyfont.Dispose()
+        whitePen.Dispose()
+        lgrayPen.Dispose()
+        steelbluePen.Dispose()
+        graBrush.Dispose()
+        greenBrush.Dispose()
+        steelblueBrush.Dispose()
+        pinkBrush.Dispose()
+        skyblue2Brush.Dispose()
+        orangeBrush.Dispose()
+        redBrush.Dispose()
+        sf2.Dispose()
         sf.Dispose()
         myPen.Dispose()
         whiteBrush.Dispose()
@@ -306,7 +323,7 @@ Partial Public Class cntTraning
         End If
         '語数
         g2.DrawImage(Tra33QBMP(2), Tra33QRect(2))
-        msize = g2.MeasureString(Tra33Hstr(0), sss)
+        msize = g2.MeasureString(Tra33Hstr(0) & vbCrLf & Tra33Hstr(2), smallmyfont)
         If msize.Width > 480 Then
             g2.TranslateTransform(Tra33HRect(2).X, Tra33HRect(2).Y)
             g2.ScaleTransform(0.8, 1)    '文字を横方向へ 0.8倍に縮小
@@ -341,6 +358,22 @@ Partial Public Class cntTraning
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
         sss.Dispose()
+        Q1stmyfont.Dispose()
+        Q2stmyfont.Dispose()
+        ksmallmyfont.Dispose()
+        Key1stmyfont.Dispose()
+        Ans1stmyfont.Dispose()
+        smallmyfont.Dispose()
+        whitePen.Dispose()
+        redPen.Dispose()
+        grayPen.Dispose()
+        lgrayBrush.Dispose()
+        greenBrush.Dispose()
+        pinkBrush.Dispose()
+        skyblue2Brush.Dispose()
+        orangeBrush.Dispose()
+        redBrush.Dispose()
+        sf2.Dispose()
         sf.Dispose()
         myPen.Dispose()
         whiteBrush.Dispose()
