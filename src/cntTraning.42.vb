@@ -194,7 +194,23 @@ Partial Public Class cntTraning
         ' The menu is painted after the copy, straight onto e.Graphics, so it stays on top.
         scrContentsBase.PaintMenu(e, TraIndexStr)
         fontn2W.Dispose()
+        fontm.Dispose()
+        fontS.Dispose()
+        fontL.Dispose()
+        fontHS.Dispose()
+        fontMS.Dispose()
+        fontSmN2.Dispose()
         freeSC.Dispose()
+        FarSc.Dispose()
+        WhiteLin.Dispose()
+        RedLin.Dispose()
+        GrayPen.Dispose()
+        grayBrush.Dispose()
+        greenBrush.Dispose()
+        pinkBrush.Dispose()
+        CyanBrush.Dispose()
+        OrangeBrush.Dispose()
+        RedBrush.Dispose()
         NomalPath.Dispose()
         whitlieBlack.Dispose()
         blackBrush.Dispose()
@@ -293,6 +309,11 @@ Partial Public Class cntTraning
 
         memBmp.Dispose()
         MemG.Dispose()
+        smallFont.Dispose()
+        HiraFontS.Dispose()
+        hiraFont.Dispose()
+        blackBrush.Dispose()
+        freeSC.Dispose()
     End Sub
 #End Region
 
