@@ -111,6 +111,7 @@ Partial Public Class cntTraning
         Tra31ListMarkRect(2).Y = 106
         Tra31ListMarkRect(2).Width = TraOPCBmp.Width                        '//まるOP桜マーク幅
         Tra31ListMarkRect(2).Height = TraOPCBmp.Height
+        TraOPCBmp.Dispose()
 
         '****二重丸用赤色画像の設定
         redNijyumaruBMP = My.Resources.Nijyu_Maru
