@@ -159,6 +159,7 @@ Partial Class cntTraning
         Dim tmptmpbmp As Bitmap = My.Resources._9_5_title_ideomC
 
         ogh.DrawImage(tmptmpbmp, CInt(Me.Width / 2 - (TramenuClassBMP.Width / 2)) + TramenuClassBMP.Width + TramenuMaruNoBMP.Width, 88, tmptmpbmp.Width, tmptmpbmp.Height)
+        tmptmpbmp.Dispose()
 
         ogh.DrawImage(Tra95ToMenuBmp, Tra95ToMenuRect)
         ogh.DrawImage(Tra95ToSelectBmp, Tra95ToSelectRect)
@@ -187,6 +188,12 @@ Partial Class cntTraning
         myfont12Bold.Dispose()
         mypictureBmp.Dispose()
         ogh.Dispose()
+        myKenteiBase.Dispose()
+        myKentei.Dispose()
+        myBig.Dispose()
+        myBrush.Dispose()
+        myRedBrush.Dispose()
+        sf.Dispose()
 
     End Sub
 
