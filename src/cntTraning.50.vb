@@ -159,6 +159,8 @@ Partial Public Class cntTraning
 			' Each Single width is rounded as it is added, so this total can differ from s2.Width.
 			lKugiriWidth = lKugiriWidth + 文字列幅.Width
 		Next
+		g.Dispose()
+		文字列幅フォント.Dispose()
 		Dim lMojiWidth As Integer
 		lMojiWidth = s1.Width + lKugiriWidth + s3.Width
 
