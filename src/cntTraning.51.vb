@@ -236,7 +236,7 @@ Partial Public Class cntTraning
             i = TraiKeyMax
             ' Scans back from the end for a space whose preceding text fits in Me.Width - 64, so
             ' the first line holds as many words as fit. On exit, i is the index of that space. A
-            ' sentence with no such space keeps i falling below zero.
+            ' sentence with no such space stops the scan with i at zero.
             Do
                 i = i - 1
                 If TraQBoxStr(i) = " " Then
@@ -259,7 +259,7 @@ Partial Public Class cntTraning
                         Exit Do
                     End If
                 End If
-            Loop
+            Loop Until i <= 0
 
             '右詰めの箱の範囲を計算
             For ii = i To TraiKeyMax
@@ -307,8 +307,8 @@ Partial Public Class cntTraning
             Tra93BoxRect(0).Y = Tra33MusikuiRect.Y
             Tra93BoxRect(0).X = 12
 
-            '最初に出てくる[" "]の前まで箱の大きさを設定
-            For ii = 1 To i - 1
+            '最初に出てくる[" "]まで箱の大きさを設定
+            For ii = 1 To i
                 b = g.MeasureString(TraQBoxStr(ii), tFont)
 
                 Select Case TraTxtLageMode
@@ -326,6 +326,16 @@ Partial Public Class cntTraning
                 Tra93BoxRect(ii).X = Tra93BoxRect(ii - 1).X + Tra93BoxRect(ii - 1).Width
             Next ii
             '改行後の[" "]の前まで箱の大きさを設定
+            b = g.MeasureString(TraQBoxStr(i + 1), tFont)
+
+            Select Case TraTxtLageMode
+                Case 1
+                    '中
+                    b.Width = b.Width * 0.8
+                Case 2
+                    '小
+                    b.Width = b.Width * 0.7
+            End Select
             Tra93BoxRect(i + 1).Width = b.Width
             Tra93BoxRect(i + 1).Height = b.Height
             Tra93BoxRect(i + 1).Y = Tra33MusikuiRect.Y + Tra93BoxRect(i + 1).Height + 2
@@ -404,6 +414,9 @@ Partial Public Class cntTraning
             Tra93ZeroRect.Height = Tra33MusikuiRect.Height * 2
 
         End If
+        tFont.Dispose()
+        AFont.Dispose()
+        g.Dispose()
 
         'キーボードの位置を第一空欄に設定する
         TraiKeyPos = 0
@@ -604,6 +617,8 @@ ERR_:
 
         b.Dispose()
         tg.Dispose()
+        font1.Dispose()
+        format1.Dispose()
     End Sub
 
 
