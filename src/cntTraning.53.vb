@@ -404,7 +404,7 @@ Partial Public Class cntTraning
                     'リスト２
                     If pos.Y >= Tra95subRect(1, 0).Y AndAlso pos.Y <= Tra95subRect(1, 0).Y + Tra95subRect(1, 0).Height Then
                         Tra31subBMP(1) = My.Resources.A_5_seiseki2_ovr
-                    ElseIf pos.Y >= Tra95subRect(1, 1).Y AndAlso pos.Y <= Tra95subRect(1, 1).Y + Tra95subRect(1, 2).Height Then
+                    ElseIf pos.Y >= Tra95subRect(1, 1).Y AndAlso pos.Y <= Tra95subRect(1, 1).Y + Tra95subRect(1, 1).Height Then
                         Tra31subBMP(4) = My.Resources.A_5_seiseki5_ovr
 
                     ElseIf pos.Y >= Tra95subRect(1, 2).Y AndAlso pos.Y <= Tra95subRect(1, 2).Y + Tra95subRect(1, 2).Height Then
@@ -452,7 +452,7 @@ Partial Public Class cntTraning
 
                 '次の問題へ（戻る）
                 If pos.X >= Tra93NextQRect.X AndAlso pos.X <= Tra93NextQRect.X + Tra93NextQRect.Width Then
-                    If pos.Y >= Tra93NextQRect.Y AndAlso pos.Y <= Tra95ToMenuRect.Y + Tra93NextQRect.Height Then
+                    If pos.Y >= Tra93NextQRect.Y AndAlso pos.Y <= Tra93NextQRect.Y + Tra93NextQRect.Height Then
                         Tra93NextQBmp = My.Resources._3_4_2_return_ovr
                     End If
                 End If
