@@ -144,10 +144,12 @@ Partial Public Class cntTraning
                 Dim redListMaruNoBMP As Bitmap = My.Resources._3_1_sakura_on
                 redListMaruNoBMP.MakeTransparent(Color.Yellow)
                 MCDC.DrawImage(redListMaruNoBMP, Tra31ListMarkRect(i))
+                redListMaruNoBMP.Dispose()
             Else
                 Dim whListMaruNoBMP As Bitmap = My.Resources._3_1_sakura_off
                 whListMaruNoBMP.MakeTransparent(Color.Yellow)
                 MCDC.DrawImage(whListMaruNoBMP, Tra31ListMarkRect(i))
+                whListMaruNoBMP.Dispose()
             End If
         Next
 
@@ -161,7 +163,12 @@ Partial Public Class cntTraning
         scrContentsBase.PaintMenu(e, Me.TraIndexStr)
 
         font24.Dispose()
+        fontCm.Dispose()
+        fontC.Dispose()
         sf.Dispose()
+        sf2.Dispose()
+        sbGy.Dispose()
+        sbLG.Dispose()
         penK.Dispose()
         sbW.Dispose()
         sbK.Dispose()
@@ -383,6 +390,8 @@ Partial Public Class cntTraning
         'インデックスサブ関数コール
         scrContentsBase.PaintMenu(e, Me.TraIndexStr)
 
+        fontC.Dispose()
+        sbK.Dispose()
         bmpImage.Dispose()
         MCDC.Dispose()
 
