@@ -235,6 +235,24 @@ Partial Public Class cntTraning
 
         Lbl3Font.Dispose()
         sf.Dispose()
+        sfR.Dispose()
+        LblFont.Dispose()
+        Lbl2Font.Dispose()
+        Lbl4Font.Dispose()
+        Lbl5Font.Dispose()
+        Lbl6Font.Dispose()
+        Lbl7Font.Dispose()
+        PenWhite.Dispose()
+        PenLightGray.Dispose()
+        PenSteelBlue.Dispose()
+        Pen5Red.Dispose()
+        Gray146Gray.Dispose()
+        LightGrayGreenBrush.Dispose()
+        SteelBlueBrush.Dispose()
+        BTUPennkku.Dispose()
+        BIUddrame.Dispose()
+        HakaironeBrush.Dispose()
+        KojisumitonBrush.Dispose()
 
         Pen1kuro.Dispose()
         White05White.Dispose()
@@ -585,6 +603,13 @@ Partial Public Class cntTraning
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
         '' ''メニュー追加
         scrContentsBase.PaintMenu(e, TraIndexStr)
+
+        Lbl1Font.Dispose()
+        TeiFont.Dispose()
+        SeikaiNum.Dispose()
+        LblMenu.Dispose()
+        TeiNormal.Dispose()
+        sf.Dispose()
 
         bgbmp.Dispose()
         buf.Dispose()
