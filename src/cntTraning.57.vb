@@ -525,6 +525,13 @@ Partial Public Class cntTraning
         selectjihoFont.Dispose()
         kisokuSetuzokuString15.Dispose()
         kisokuSetuzokuString20.Dispose()
+        drawFString20_Kisoku.Dispose()
+        drawFString20_Kisoku_J.Dispose()
+        kisokuSetuzokuString30.Dispose()
+        strBrush.Dispose()
+        strBrushRed.Dispose()
+        c.Dispose()
+        tmpImg.Dispose()
 
         tmpBmp.Dispose()
         tmpGrp.Dispose()
