@@ -40,8 +40,8 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources.B_1_list_3_def
                         Tra31ListBmp(4) = My.Resources.B_1_list_4_def
                         Tra31ListBmp(5) = My.Resources.B_1_list_5_def
-                        Tra31ListBmp(1) = My.Resources.B_1_list_1_ent
-                        Tra31ListBmp(0) = My.Resources.B_1_list_1_def
+                        Tra31ListBmp(2) = My.Resources.B_1_list_2_ent
+                        Tra31ListBmp(0) = My.Resources.B_1_list_2_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
                         TraCategoryInt = 2
                         ModeSetB1()
@@ -52,8 +52,8 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources.B_1_list_3_def
                         Tra31ListBmp(4) = My.Resources.B_1_list_4_def
                         Tra31ListBmp(5) = My.Resources.B_1_list_5_def
-                        Tra31ListBmp(1) = My.Resources.B_1_list_1_ent
-                        Tra31ListBmp(0) = My.Resources.B_1_list_1_def
+                        Tra31ListBmp(3) = My.Resources.B_1_list_3_ent
+                        Tra31ListBmp(0) = My.Resources.B_1_list_3_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
                         TraCategoryInt = 3
                         ModeSetB1()
@@ -64,8 +64,8 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources.B_1_list_3_def
                         Tra31ListBmp(4) = My.Resources.B_1_list_4_def
                         Tra31ListBmp(5) = My.Resources.B_1_list_5_def
-                        Tra31ListBmp(1) = My.Resources.B_1_list_1_ent
-                        Tra31ListBmp(0) = My.Resources.B_1_list_1_def
+                        Tra31ListBmp(4) = My.Resources.B_1_list_4_ent
+                        Tra31ListBmp(0) = My.Resources.B_1_list_4_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
                         TraCategoryInt = 4
                         ModeSetB1()
@@ -76,8 +76,8 @@ Partial Public Class cntTraning
                         Tra31ListBmp(3) = My.Resources.B_1_list_3_def
                         Tra31ListBmp(4) = My.Resources.B_1_list_4_def
                         Tra31ListBmp(5) = My.Resources.B_1_list_5_def
-                        Tra31ListBmp(1) = My.Resources.B_1_list_1_ent
-                        Tra31ListBmp(0) = My.Resources.B_1_list_1_def
+                        Tra31ListBmp(5) = My.Resources.B_1_list_5_ent
+                        Tra31ListBmp(0) = My.Resources.B_1_list_5_def
                         Tra31ListRect(0).Width = Tra31ListBmp(0).Width
                         TraCategoryInt = 5
                         ModeSetB1()
@@ -890,7 +890,7 @@ Partial Public Class cntTraning
                                 Exit Sub
                         End Select
 
-                    ElseIf pos.Y >= Tra95subRect(1, 1).Y AndAlso pos.Y <= Tra95subRect(1, 1).Y + Tra95subRect(1, 2).Height Then
+                    ElseIf pos.Y >= Tra95subRect(1, 1).Y AndAlso pos.Y <= Tra95subRect(1, 1).Y + Tra95subRect(1, 1).Height Then
                         '(1,1)=第2章 第5回
 
                         PlaySound(SEWavFolderStr & "1click1.wav", SoundBuffer.Se1, False, -1)
