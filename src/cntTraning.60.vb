@@ -230,12 +230,11 @@ Partial Public Class cntTraning
                 Tra33QBMP(2) = My.Resources._9_3_wayaku_def
 
                 ' On the last question, when the counter is at Tra33syutudaiMax - 1 or beyond,
-                ' only Tra94seiseki_miniBmp is reset. Otherwise only Tra35NextTryBmp is reset.
+                ' Tra94seiseki_miniBmp is reset too. Tra35NextTryBmp is always reset.
                 If Tra33qcnt >= (Tra33syutudaiMax - 1) Then
                     Tra94seiseki_miniBmp = My.Resources._9_4_toSeiseki2_def
-                Else
-                    Tra35NextTryBmp = My.Resources._9_3_next_def
                 End If
+                Tra35NextTryBmp = My.Resources._9_3_next_def
 
 
                 ' Retry shows the grey image while Tra33qcnt is below 1, for example on the first
@@ -639,7 +638,7 @@ Partial Public Class cntTraning
                 Next
 
                 If pos.X >= Tra93NextQRect.X AndAlso pos.X <= Tra93NextQRect.X + Tra93NextQRect.Width Then
-                    If pos.Y >= Tra93NextQRect.Y AndAlso pos.Y <= Tra95ToMenuRect.Y + Tra93NextQRect.Height Then
+                    If pos.Y >= Tra93NextQRect.Y AndAlso pos.Y <= Tra93NextQRect.Y + Tra93NextQRect.Height Then
                         Tra93NextQBmp = My.Resources._3_4_2_return_ovr
                     End If
                 End If
