@@ -126,10 +126,12 @@ Partial Public Class cntTraning
                 Dim chk = My.Resources._3_1_sakura_on
                 chk.MakeTransparent(Color.Yellow)
                 bfG.DrawImage(chk, Tra31ListMarkRect(i))
+                chk.Dispose()
             Else
                 Dim chk = My.Resources._3_1_sakura_off
                 chk.MakeTransparent(Color.Yellow)
                 bfG.DrawImage(chk, Tra31ListMarkRect(i))
+                chk.Dispose()
             End If
         Next
         bfG.DrawImage(TraNaviBMP, TraNaviRect)
@@ -142,11 +144,16 @@ Partial Public Class cntTraning
         ' The menu is drawn directly after the copy so that it lies on top of the buffered image.
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
+        fnt7.Dispose()
+        fnt9.Dispose()
         fnt16.Dispose()
         stf5.Dispose()
+        stf6.Dispose()
         pn.Dispose()
         bwhitebrush.Dispose()
         bblackbrush.Dispose()
+        bgrayBrush.Dispose()
+        bgreenBrush.Dispose()
         bf.Dispose()
         bfG.Dispose()
 
