@@ -382,7 +382,7 @@ Partial Public Class cntTraning
                 TraB1maruCnt = 4
 
             Case Else
-                Tra31subBMP(1) = My.Resources.B_1_maru1_def
+                Tra31subBMP(0) = My.Resources.B_1_maru1_def
                 chkdate = gUserDB.GetStudyDay(4, 1, -1, -1, 1)
                 If chkdate = cmpdate Then
                     Tra31subStr(1) = "－"
@@ -390,7 +390,7 @@ Partial Public Class cntTraning
                     Tra31subStr(1) = chkdate.ToString("yyyy.MM.dd")
                 End If
 
-                Tra31subBMP(2) = My.Resources.B_1_maru2_def
+                Tra31subBMP(1) = My.Resources.B_1_maru2_def
                 chkdate = gUserDB.GetStudyDay(4, 1, -1, -1, 2)
                 If chkdate = cmpdate Then
                     Tra31subStr(2) = "－"
@@ -398,7 +398,7 @@ Partial Public Class cntTraning
                     Tra31subStr(2) = chkdate.ToString("yyyy.MM.dd")
                 End If
 
-                Tra31subBMP(3) = My.Resources.B_1_maru3_def
+                Tra31subBMP(2) = My.Resources.B_1_maru3_def
                 chkdate = gUserDB.GetStudyDay(4, 1, -1, -1, 3)
                 If chkdate = cmpdate Then
                     Tra31subStr(3) = "－"
@@ -406,7 +406,7 @@ Partial Public Class cntTraning
                     Tra31subStr(3) = chkdate.ToString("yyyy.MM.dd")
                 End If
 
-                Tra31subBMP(4) = My.Resources.B_1_maru4_def
+                Tra31subBMP(3) = My.Resources.B_1_maru4_def
                 chkdate = gUserDB.GetStudyDay(4, 1, -1, -1, 4)
                 If chkdate = cmpdate Then
                     Tra31subStr(4) = "－"
@@ -414,7 +414,7 @@ Partial Public Class cntTraning
                     Tra31subStr(4) = chkdate.ToString("yyyy.MM.dd")
                 End If
 
-                Tra31subBMP(5) = My.Resources.B_1_maru5_def
+                Tra31subBMP(4) = My.Resources.B_1_maru5_def
                 chkdate = gUserDB.GetStudyDay(4, 1, -1, -1, 5)
                 If chkdate = cmpdate Then
                     Tra31subStr(5) = "－"
@@ -422,7 +422,7 @@ Partial Public Class cntTraning
                     Tra31subStr(5) = chkdate.ToString("yyyy.MM.dd")
                 End If
 
-                Tra31subBMP(6) = My.Resources.B_1_maru6_def
+                Tra31subBMP(5) = My.Resources.B_1_maru6_def
                 chkdate = gUserDB.GetStudyDay(4, 1, -1, -1, 6)
                 If chkdate = cmpdate Then
                     Tra31subStr(6) = "－"
@@ -430,7 +430,7 @@ Partial Public Class cntTraning
                     Tra31subStr(6) = chkdate.ToString("yyyy.MM.dd")
                 End If
 
-                Tra31subBMP(7) = My.Resources.B_1_maru7_def
+                Tra31subBMP(6) = My.Resources.B_1_maru7_def
                 chkdate = gUserDB.GetStudyDay(4, 1, -1, -1, 7)
                 If chkdate = cmpdate Then
                     Tra31subStr(7) = "－"
@@ -467,7 +467,7 @@ Partial Public Class cntTraning
         ' same lesson numbers as the date lookup above. Category 5 writes only flags 0 to 3,
         ' matching its four rows.
         Select Case TraCategoryInt
-            Case 1
+            Case 1, Is < 1, Is > 5
                 skTubool = gUserDB.CheckStudyDayFlag(4, 1, -1, -1, 1, 1)
                 TraNijyumaruCompleteSW_BOX(0) = skTubool
                 skTubool = gUserDB.CheckStudyDayFlag(4, 1, -1, -1, 2, 1)
