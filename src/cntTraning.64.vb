@@ -265,7 +265,25 @@ Partial Public Class cntTraning
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
         font31KB.Dispose()
+        font34ttl.Dispose()
+        font31QB.Dispose()
+        fontAnsCK.Dispose()
+        fontQcntKB.Dispose()
+        fontLsub1Str.Dispose()
+        fontLstr.Dispose()
         sf.Dispose()
+        sf2.Dispose()
+        spaceSPen.Dispose()
+        spaceSPenB.Dispose()
+        tyosenBPen.Dispose()
+        tyosenSPenB.Dispose()
+        brshGray.Dispose()
+        brshGreen.Dispose()
+        brshBlue.Dispose()
+        brshPink.Dispose()
+        brshBlue2.Dispose()
+        brshOrange.Dispose()
+        brshRed.Dispose()
 
         LSpenB.Dispose()
 
@@ -677,6 +695,12 @@ Partial Public Class cntTraning
 
         bufB.Dispose()
         g.Dispose()
+        font9b.Dispose()
+        font11b.Dispose()
+        font12b.Dispose()
+        fontQ3_3muix.Dispose()
+        brshBlack.Dispose()
+        sf.Dispose()
     End Sub
 #End Region
 
