@@ -76,12 +76,12 @@ Partial Public Class cntTraning
         ' Only answered rows show their sentence and translation.
         Select Case TraSeiHiBox(ii)
           Case "○", "×"
-            ' The width of the sentence picks the layout. Text from 480 to 599 px keeps its
+            ' The width of the sentence picks the layout. Text from 480 to 600 px keeps its
             ' position but squeezes the translation to 70 % width. Text over 600 px moves up 14 px
             ' and pushes the translation down 18 px.
             sizQ = Buf_g.MeasureString(TraDB2str(ii, 1, 0), fnt10_000_000)
             Select Case sizQ.Width
-              Case 480 To 599
+              Case 480 To 600
                 rect = New Rectangle(Tra35TxetRect(ii, 0).X, CInt(Tra35TxetRect(ii, 0).Y + Tra35TxetRect(ii, 0).Height / 2 - sizQ.Height * 0.8 + TraSclBarPos.Y), 490, 64)
                 gCmnText.DrawTextKakkoRed(Buf_g, TraDB2str(ii, 1, 0), fnt10_000_000, brs64222, rect)
                 Buf_g.TranslateTransform(rect.X, rect.Y + sizQ.Height)
@@ -157,6 +157,12 @@ Partial Public Class cntTraning
 
       fnt10_000_000.Dispose()
       fnt12_000_000Bold.Dispose()
+      stFonts10.Dispose()
+      fnt9_000_000Bold.Dispose()
+      fnt20_000_000Bold.Dispose()
+      brs64222.Dispose()
+      brsRed.Dispose()
+      sf.Dispose()
 
       Buf_bmp.Dispose()
       Buf_g.Dispose()
