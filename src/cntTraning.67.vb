@@ -276,6 +276,13 @@ Partial Public Class cntTraning
             Next
 
             '問題単語２レイル目用ブロック作成
+            Box = Graphi.MeasureString(TraQBoxStr(Work11 + 1), TxtMoji)
+            Select Case TraTxtLageMode
+                Case 1     '文字サイズ補正
+                    Box.Width = Box.Width * 0.8
+                Case 2
+                    Box.Width = Box.Width * 0.7
+            End Select
             Tra93BoxRect(Work11 + 1).Width = Box.Width
             ' The space at Work11 gets no box of its own. Line two starts at Work11 + 1 at X = 0,
             ' one box height plus 2 px lower.
@@ -496,6 +503,10 @@ Partial Public Class cntTraning
 
         Me.Invalidate()
 
+        Graphi.Dispose()
+        TxtMoji.Dispose()
+        Work1Moji.Dispose()
+
         Exit Sub
 
 err_:
@@ -532,6 +543,8 @@ err_:
         'サーフェイス解放
         buf.Dispose()
         g2.Dispose()
+        myFont3.Dispose()
+        StringFormat1.Dispose()
     End Sub
 
     '### 11.7 ############################################################################
