@@ -104,16 +104,19 @@ Partial Public Class cntTraning
             ' Only the first three completion flags get a mark, and entry 2 uses the green one.
             ' MakeTransparent turns the yellow pixels clear so the menu item shows through the
             ' mark.
+            If TraMainCompMarkBMP IsNot Nothing Then TraMainCompMarkBMP.Dispose()
             TraMainCompMarkBMP = My.Resources._2_1_Compret_Maek
             TraMainCompMarkBMP.MakeTransparent(Color.Yellow)
             offg.DrawImage(TraMainCompMarkBMP, Tra21menuRect(0))
         End If
         If TraMainCompleteSW_BOX(1) = True Then
+            If TraMainCompMarkBMP IsNot Nothing Then TraMainCompMarkBMP.Dispose()
             TraMainCompMarkBMP = My.Resources._2_1_Compret_Maek
             TraMainCompMarkBMP.MakeTransparent(Color.Yellow)
             offg.DrawImage(TraMainCompMarkBMP, Tra21menuRect(1))
         End If
         If TraMainCompleteSW_BOX(2) = True Then
+            If TraMainCompMarkBMP IsNot Nothing Then TraMainCompMarkBMP.Dispose()
             TraMainCompMarkBMP = My.Resources._2_1_Compret_Maek_Green
             TraMainCompMarkBMP.MakeTransparent(Color.Yellow)
             offg.DrawImage(TraMainCompMarkBMP, Tra21menuRect(2))
@@ -130,10 +133,13 @@ Partial Public Class cntTraning
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
         Font13.Dispose()
+        Font10.Dispose()
+        Font9.Dispose()
         sf.Dispose()
         Pen.Dispose()
         CreamBrs.Dispose()
         blackBrs.Dispose()
+        GrayBrs.Dispose()
 
         bmp.Dispose()
         offg.Dispose()
@@ -234,10 +240,12 @@ Partial Public Class cntTraning
                 Dim bmpMark As Bitmap = My.Resources._3_1_sakura_on
                 bmpMark.MakeTransparent(Color.Yellow)
                 offg.DrawImage(bmpMark, Tra31ListMarkRect(i))
+                bmpMark.Dispose()
             Else
                 Dim bmpMark As Bitmap = My.Resources._3_1_sakura_off
                 bmpMark.MakeTransparent(Color.Yellow)
                 offg.DrawImage(bmpMark, Tra31ListMarkRect(i))
+                bmpMark.Dispose()
             End If
 
         Next
@@ -257,6 +265,11 @@ Partial Public Class cntTraning
         Pen.Dispose()
         CreamBrs.Dispose()
         GrayBrs.Dispose()
+        FontA.Dispose()
+        Font10.Dispose()
+        GrayBrs2.Dispose()
+        MidGBrs.Dispose()
+        sf2.Dispose()
 
         bmp.Dispose()
         offg.Dispose()
@@ -305,6 +318,8 @@ Partial Public Class cntTraning
         e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
 
+        Font10.Dispose()
+        GrayBrs2.Dispose()
         bmp.Dispose()
         offg.Dispose()
     End Sub
@@ -499,7 +514,7 @@ Partial Public Class cntTraning
                         offg.DrawImage(MaruBmp, CInt(Tra33QRect(i).X + Tra33QRect(i).Width / 2 - MaruBmp.Width / 2), CInt(Tra33QRect(i).Y + Tra33QRect(i).Height / 2 - MaruBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
                     Case "×"
                         BatuBmp.MakeTransparent(Color.Yellow)
-                        offg.DrawImage(BatuBmp, CInt(Tra33QRect(i).X + Tra33QRect(i).Width / 2 - BatuBmp.Width / 2), CInt(Tra33QRect(i).Y + Tra33QRect(i).Height / 2 - BatuBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
+                        offg.DrawImage(BatuBmp, CInt(Tra33QRect(i).X + Tra33QRect(i).Width / 2 - BatuBmp.Width / 2), CInt(Tra33QRect(i).Y + Tra33QRect(i).Height / 2 - BatuBmp.Height / 2), BatuBmp.Width, BatuBmp.Height)
 
                 End Select
             End If
@@ -514,6 +529,17 @@ Partial Public Class cntTraning
 
         CreamBrh.Dispose()
         GrayBrs.Dispose()
+        Font18.Dispose()
+        Font10.Dispose()
+        Font14.Dispose()
+        Font15.Dispose()
+        GrayBrs2.Dispose()
+        MidGBrs.Dispose()
+        OranBrs.Dispose()
+        AquaBrs.Dispose()
+        yellBrs.Dispose()
+        redBrs.Dispose()
+        sf3.Dispose()
 
         bmp.Dispose()
         offg.Dispose()
@@ -560,14 +586,20 @@ Partial Public Class cntTraning
         ' The two base images sit flush outside TraTargetIconBaseRect. A ends at its left edge,
         ' and B starts at its right edge.
         offg.DrawImage(kaw, TraTargetIconBaseRect.X - kaw.Width, TraTargetIconBaseRect.Y, kaw.Width, kaw.Height)
+        kaw.Dispose()
         kaw = My.Resources.target_baseB
         offg.DrawImage(kaw, TraTargetIconBaseRect.X + TraTargetIconBaseRect.Width, TraTargetIconBaseRect.Y, kaw.Width, kaw.Height)
+        kaw.Dispose()
         For i = 0 To TraTargetIconCnt - 1
             'ターゲット?
             offg.DrawImage(TraTargetIconBMP(i), TraTargetIconRect(i))
         Next
 
         offg.DrawImage(Tra34VoiceCochBMP, Tra34VoiceCochRect)
+        Font14.Dispose()
+        Font10.Dispose()
+        GrayBrs.Dispose()
+        sf.Dispose()
 
 
         g.DrawImage(bmp, 0, 0, ClientRectangle, GraphicsUnit.Pixel)
