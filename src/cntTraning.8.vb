@@ -74,8 +74,10 @@ Partial Class cntTraning
         ' Base A ends exactly at the left edge of TraTargetIconBaseRect, and base B starts at its
         ' right edge, so the two frame the icon row.
         canvasG.DrawImage(baseBmp, TraTargetIconBaseRect.X - baseBmp.Width, TraTargetIconBaseRect.Y, baseBmp.Width, baseBmp.Height)
+        baseBmp.Dispose()
         baseBmp = My.Resources.target_baseB
         canvasG.DrawImage(baseBmp, TraTargetIconBaseRect.X + TraTargetIconBaseRect.Width, TraTargetIconBaseRect.Y, baseBmp.Width, baseBmp.Height)
+        baseBmp.Dispose()
         Dim qLen As Integer
         Dim openPos, closePos As Integer
         For idx = 0 To TraTargetIconCnt - 1
@@ -160,6 +162,18 @@ Partial Class cntTraning
         scrContentsBase.PaintMenu(e, TraIndexStr)
         descFont.Dispose()
         centerFmt.Dispose()
+        farFmt.Dispose()
+        questionFont.Dispose()
+        questionSubFont.Dispose()
+        hintFont.Dispose()
+        cntFont.Dispose()
+        smallFont.Dispose()
+        grayBrush.Dispose()
+        greenBrush.Dispose()
+        pinkBrush.Dispose()
+        cyanBrush.Dispose()
+        orangeBrush.Dispose()
+        redBrush.Dispose()
         blackPen.Dispose()
         whiteBrush.Dispose()
         darkBrush.Dispose()
@@ -200,8 +214,10 @@ Partial Class cntTraning
         'ターゲットアイコン
         Dim baseBmp As System.Drawing.Bitmap = My.Resources.target_baseA
         canvasG.DrawImage(baseBmp, TraTargetIconBaseRect.X - baseBmp.Width, TraTargetIconBaseRect.Y, baseBmp.Width, baseBmp.Height)
+        baseBmp.Dispose()
         baseBmp = My.Resources.target_baseB
         canvasG.DrawImage(baseBmp, TraTargetIconBaseRect.X + TraTargetIconBaseRect.Width, TraTargetIconBaseRect.Y, baseBmp.Width, baseBmp.Height)
+        baseBmp.Dispose()
         For idx = 0 To TraTargetIconCnt - 1
             canvasG.DrawImage(TraTargetIconBMP(idx), TraTargetIconRect(idx))
         Next
@@ -234,6 +250,10 @@ Partial Class cntTraning
         screenG.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
         playFont.Dispose()
+        cntFont.Dispose()
+        smallFont.Dispose()
+        darkBrush.Dispose()
+        centerFmt.Dispose()
         canvasBmp.Dispose()
         canvasG.Dispose()
     End Sub
@@ -318,7 +338,7 @@ Partial Class cntTraning
         Next
 
         '正解数
-        For idx = 0 To 9
+        For idx = 0 To Tra33syutudaiMax - 1
             If TraSeiHiBox(idx) = "○" Then
                 maruCnt = maruCnt + 1
             End If
@@ -368,6 +388,11 @@ Partial Class cntTraning
         screenG.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
         wordFont.Dispose()
+        qNoFont.Dispose()
+        smallFont.Dispose()
+        bigFont.Dispose()
+        darkBrush.Dispose()
+        centerFmt.Dispose()
         hintFont.Dispose()
         descFont.Dispose()
         jpFont.Dispose()
@@ -393,6 +418,8 @@ Partial Class cntTraning
         ' The name is right-aligned to end at canvas pixel 520, row 178. These coordinates stay
         ' fixed whatever the control's size.
         canvasG.DrawString(TraUserNameStr, nameFont, System.Drawing.Brushes.Black, 520.0F, 178.0F, farFmt)
+        nameFont.Dispose()
+        farFmt.Dispose()
         screenG.DrawImage(canvasBmp, 0, 0, Me.ClientRectangle, System.Drawing.GraphicsUnit.Pixel)
         screenG.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
         scrContentsBase.PaintMenu(e, TraIndexStr)
