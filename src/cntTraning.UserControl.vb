@@ -436,6 +436,10 @@ Partial Public Class cntTraning
             TraHintRect(hhi).Height = sizeA.Height
         Next
 
+        clgraphTmp.Dispose()
+        NewLogfont.Dispose()
+        fontHint.Dispose()
+
         If DebugSW = False Then
             Timer1.Enabled = True
         End If
@@ -576,6 +580,8 @@ ErrorLabel:
         '後始末
         bmp.Dispose()
         canvas.Dispose()
+        NewLogfont.Dispose()
+        Fmt.Dispose()
 
     End Sub
 
