@@ -95,8 +95,12 @@ Public Class frmGuide
 
         graphics1.DrawImage(offbmp, 0, 0, ClientRectangle, GraphicsUnit.Pixel)
         fFont.Dispose()
+        fFont2.Dispose()
+        b.Dispose()
+        sf.Dispose()
         offbmp.Dispose()
         g.Dispose()
+        graphics1.Dispose()
     End Sub
 
     Private Sub cutVideo_MouseDown(ByVal sender As System.Object, _
@@ -113,6 +117,8 @@ Public Class frmGuide
 
         ' Both buttons reset to the normal image on every move, so leaving a button drops its
         ' highlight.
+        TraStartBmp.Dispose()
+        TraCancelBmp.Dispose()
         TraStartBmp = My.Resources.popup_guid_start_def
         TraCancelBmp = My.Resources.popup_guid_cancel_def
 
@@ -123,8 +129,10 @@ Public Class frmGuide
         If TraStartRect.Y <= PosY And PosY <= TraStartRect.Y + TraStartRect.Height Then
             PosX = pos.X
             If TraStartRect.X <= PosX And PosX <= TraStartRect.X + TraStartRect.Width Then
+                TraStartBmp.Dispose()
                 TraStartBmp = My.Resources.popup_guid_start_ovr
             ElseIf TraCancelRect.X <= PosX And PosX <= TraCancelRect.X + TraCancelRect.Width Then
+                TraCancelBmp.Dispose()
                 TraCancelBmp = My.Resources.popup_guid_cancel_ovr
             Else
             End If
@@ -165,6 +173,7 @@ Public Class frmGuide
             PosX = pos.X
             If TraGuidChkRect.X <= PosX And PosX <= TraGuidChkRect.X + TraGuidChkRect.Width Then    'ガイドチェック
                 PlaySound(SEWavFolderStr & "1click1.wav", SoundBuffer.Se1, False, -1)
+                TraGuidChkBmp.Dispose()
                 If GuidChkSW = False Then
                     GuidChkSW = True
                     TraGuidChkBmp = My.Resources.popup_guid_jikai_chk
