@@ -101,10 +101,10 @@ Public Class kitrDBUtil
                                 ret += gKitrDB.GetKisoTangoQuestionNum(partNo, subPartNo, itemNo)
                             End If
                         Else
-                            ret += gKitrDB.GetKisoTangoQuestionNum(1, subPartNo, itemNo)
-                            ret -= gKitrDB.GetKisoTangoQuestionNum(1, 5, -1)
-                            ret += gKitrDB.GetKisoTangoQuestionNum(2, subPartNo, itemNo)
-                            ret -= gKitrDB.GetKisoTangoQuestionNum(2, 3, -1)
+                            If subPartNo <> 5 Then ret += gKitrDB.GetKisoTangoQuestionNum(1, subPartNo, itemNo)
+                            If subPartNo < 0 Then ret -= gKitrDB.GetKisoTangoQuestionNum(1, 5, itemNo)
+                            If subPartNo <> 3 Then ret += gKitrDB.GetKisoTangoQuestionNum(2, subPartNo, itemNo)
+                            If subPartNo < 0 Then ret -= gKitrDB.GetKisoTangoQuestionNum(2, 3, itemNo)
                         End If
                 End Select
             Case 3 ' 英熟語
