@@ -150,6 +150,8 @@ Public Class scrCongratulations
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         TimeCnt += 1
+        Dim oldCuntDownBmp As Bitmap = Me.CuntDownBmp
+        Dim oldBakpicBmp As Bitmap = Me.BakpicBmp
 
         Select Case TimeCnt
             Case 0
@@ -222,7 +224,18 @@ Public Class scrCongratulations
                 SetContents(scrContentsBase.ContentsType.Graduation, "")
                 ChangeScreen(ScreenType.ContentsBase, "")
         End Select
+        If oldCuntDownBmp IsNot Nothing AndAlso oldCuntDownBmp IsNot Me.CuntDownBmp Then oldCuntDownBmp.Dispose()
+        If oldBakpicBmp IsNot Nothing AndAlso oldBakpicBmp IsNot Me.BakpicBmp Then oldBakpicBmp.Dispose()
         Me.Invalidate()
+    End Sub
+
+    Private Sub scrCongratulations_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If Me.BakpicBmp IsNot Nothing Then Me.BakpicBmp.Dispose()
+        If Me.CuntDownBmp IsNot Nothing Then Me.CuntDownBmp.Dispose()
+        For i As Integer = 0 To 2
+            If Me.HanabiBmp(i) IsNot Nothing Then Me.HanabiBmp(i).Dispose()
+            If Me.Hanabi_o_Bmp(i) IsNot Nothing Then Me.Hanabi_o_Bmp(i).Dispose()
+        Next
     End Sub
 
 End Class
