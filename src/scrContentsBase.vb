@@ -38,6 +38,9 @@ Public Class scrContentsBase
         ' The text is clipped to a 600 x 12 box at (12, 7) in the painted control.
         Dim rect As New RectangleF(cMenuX, cMenuY, 600, 12)
         e.Graphics.DrawString(menu, menuFont, brush, rect, format)
+        format.Dispose()
+        brush.Dispose()
+        menuFont.Dispose()
     End Sub
 
     Public curPanel As UserControl
@@ -128,7 +131,7 @@ Public Class scrContentsBase
     Protected tabSelect As TabType
     Protected tabActive As TabType
     Protected tabOn As TabType
-    Protected tabMouse As TabType
+    Protected tabMouse As TabType = TabType.None
 
     '<summary>
     '初期設定
@@ -289,6 +292,8 @@ Public Class scrContentsBase
             tab = getTab(e.X, e.Y)
             If (tab <> TabType.None) Then
                 tabOn = tab
+            Else
+                tabOn = TabType.None
             End If
         End If
         HiddenVolume()
@@ -304,7 +309,7 @@ Public Class scrContentsBase
 
         tab = getTab(e.X, e.Y)
         ' A tab is chosen only when the button is released over the same tab it was pressed on.
-        If (tab = tabOn) Then
+        If (tab <> TabType.None And tab = tabOn) Then
             tabSelect = tabOn
             Select Case (tabSelect)
                 Case TabType.Kiso
