@@ -88,8 +88,9 @@ Public Class scrPopup
     Private Sub scrPopup_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
         If bShadow Then
             ' パネル下地
-            Dim b As SolidBrush = New SolidBrush(Color.FromArgb(128, Me.BackColor.R, Me.BackColor.G, Me.BackColor.B))
-            e.Graphics.FillRectangle(b, Me.ClientRectangle)
+            Using b As SolidBrush = New SolidBrush(Color.FromArgb(128, Me.BackColor.R, Me.BackColor.G, Me.BackColor.B))
+                e.Graphics.FillRectangle(b, Me.ClientRectangle)
+            End Using
         End If
 
         ' 描画フラグON
