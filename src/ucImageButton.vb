@@ -121,8 +121,9 @@ Public Class ucImageButton
             Else
                 ' 背景イメージが無効な場合
                 ' 親コントロールの背景色で塗りつぶす
-                Dim bgBrush As New System.Drawing.SolidBrush(Parent.BackColor)
-                e.Graphics.FillRectangle(bgBrush, 0, 0, Me.Size.Width, Me.Size.Height)
+                Using bgBrush As New System.Drawing.SolidBrush(Parent.BackColor)
+                    e.Graphics.FillRectangle(bgBrush, 0, 0, Me.Size.Width, Me.Size.Height)
+                End Using
             End If
         End If
     End Sub
