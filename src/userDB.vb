@@ -1843,9 +1843,9 @@ failure:
     Public Function ReadStudyDay(ByVal studyItemGroup As Integer, ByVal studyItemDetail As Integer, ByVal partNo As Integer, ByVal subPartNo As Integer, ByVal itemNo As Integer)
         Dim sql As String
         Dim command As SQLiteCommand
-        Dim drs As SQLiteDataReader
+        Dim drs As SQLiteDataReader = Nothing
 
-        sql = "SELECT studyDate FROM studyday"
+        sql = "SELECT studyItemGroup,studyItemDetail,partNo,subPartNo,itemNo,studyDate,flags FROM studyday"
         sql = sql & GetStudyDayWhere(studyItemGroup, studyItemDetail, partNo, subPartNo, itemNo)
 
         Dim ret As ArrayList = New ArrayList
@@ -1862,12 +1862,19 @@ failure:
                 sStudyDay.partNo = CInt(drs("partNo"))
                 sStudyDay.subPartNo = CInt(drs("subPartNo"))
                 sStudyDay.itemNo = CInt(drs("itemNo"))
-                sStudyDay.studyDate = CDate(drs("studyDate"))
-                sStudyDay.flags = CInt(drs("flags"))
+                If Not IsDBNull(drs("studyDate")) Then
+                    sStudyDay.studyDate = CDate(drs("studyDate"))
+                End If
+                If Not IsDBNull(drs("flags")) Then
+                    sStudyDay.flags = CInt(drs("flags"))
+                End If
                 ret.Add(sStudyDay)
             Loop
             drs.Close()
         Catch ex As Exception
+            If drs IsNot Nothing AndAlso Not drs.IsClosed Then
+                drs.Close()
+            End If
         End Try
 
         ReadStudyDay = ret
@@ -1901,6 +1908,7 @@ failure:
             sql = sql & ",""" & studyDate.ToString("yyyy-MM-dd HH:mm:ss") & """"
             sql = sql & ")"
         End If
+        drs.Close()
 
         Try
             command = conn.CreateCommand
@@ -2008,6 +2016,7 @@ failure:
             sql = sql & "," & flags
             sql = sql & ")"
         End If
+        drs.Close()
 
         Try
             command = conn.CreateCommand
@@ -2155,6 +2164,7 @@ failure:
             sql = sql & ",""" & getDate.ToString("yyyy-MM-dd HH:mm:ss") & """"
             sql = sql & ")"
         End If
+        drs.Close()
 
         Try
             command = conn.CreateCommand
