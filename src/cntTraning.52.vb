@@ -716,7 +716,6 @@ Partial Public Class cntTraning
                     Select Case ret
                         Case 1
                             MsgBox(TraDB2str(Tra33qcnt, 1, 0) & vbCrLf & "をマイフォルダに登録しました", , TraDialogTitle)
-                            gUserDB.AddMyFolder(folderItem)
                         Case 2
                             MsgBox(TraDB2str(Tra33qcnt, 1, 0) & vbCrLf & "はすでに登録されています", , TraDialogTitle)
                         Case Else
@@ -1173,7 +1172,6 @@ Partial Public Class cntTraning
                                 Select Case ret
                                     Case 1
                                         MsgBox(TraDB2str(i, 1, 0) & vbCrLf & "をマイフォルダに登録しました", , TraDialogTitle)
-                                        gUserDB.AddMyFolder(folderItem)
                                     Case 2
                                         MsgBox(TraDB2str(i, 1, 0) & vbCrLf & "はすでに登録されています", , TraDialogTitle)
                                     Case Else

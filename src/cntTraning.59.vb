@@ -548,7 +548,6 @@ Partial Public Class cntTraning
                         Select Case gUserDB.AddMyFolder(str)
                             Case 1
                                 MsgBox(TraDB2str(Tra33qcnt, 1, 0) & vbCrLf & "をマイフォルダに登録しました", MsgBoxStyle.OkOnly, TraDialogTitle)
-                                gUserDB.AddMyFolder(str)
                             Case 2
                                 MsgBox(TraDB2str(Tra33qcnt, 1, 0) & vbCrLf & "はすでに登録されています", MsgBoxStyle.OkOnly, TraDialogTitle)
                             Case Else
@@ -1148,7 +1147,6 @@ Partial Public Class cntTraning
                                     Select Case gUserDB.AddMyFolder(str)
                                         Case 1
                                             MsgBox(TraDB2str(i, 1, 0) & vbCrLf & "をマイフォルダに登録しました", MsgBoxStyle.OkOnly, TraDialogTitle)
-                                            gUserDB.AddMyFolder(str)
                                         Case 2
                                             MsgBox(TraDB2str(i, 1, 0) & vbCrLf & "はすでに登録されています", MsgBoxStyle.OkOnly, TraDialogTitle)
                                         Case Else
