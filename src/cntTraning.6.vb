@@ -274,14 +274,14 @@ Partial Public Class cntTraning
                     End If
 
                     ' A duration of zero means no length is known, so the position is left
-                    ' unchanged. The pixels-per-second factor is rounded to an integer before
-                    ' dividing. A bar 300 wide and 60 seconds of media give 5, so a knob 100
-                    ' pixels in gives 20 seconds.
+                    ' unchanged. The knob centre's offset is scaled by the duration over the bar
+                    ' width. A bar 300 wide and 60 seconds of media give 20 seconds for a knob
+                    ' centre 100 pixels in.
                     If AxWindowsMediaPlayer1.currentMedia.duration > 0 Then
                         Dim plgtmp As Integer
-                        plgtmp = TraVideoPlogBtnRect.X - TraVideoPlogRect.X
+                        plgtmp = TraVideoPlogBtnRect.X + (TraVideoPlogBtnRect.Width / 2) - TraVideoPlogRect.X
 
-                        TraPlogValue = plgtmp / CInt(TraVideoPlogRect.Width / AxWindowsMediaPlayer1.currentMedia.duration)
+                        TraPlogValue = CInt(plgtmp * AxWindowsMediaPlayer1.currentMedia.duration / TraVideoPlogRect.Width)
 
                     End If
 
