@@ -414,10 +414,10 @@ Partial Public Class cntTraning
                 MsgBox(TraVoiceTmp & vbCrLf &
                     "ファイルが見つかりません。")
             End If
-            ' When the file is missing, the URL is left as it was, so the play call at the end
-            ' acts on whatever the player already holds. TraPlaySW = False is the only record of
-            ' the missing file.
+            ' When the file is missing, the URL is cleared, so the play call at the end does not
+            ' replay the previous question's clip.
             TraPlaySW = False
+            AxWindowsMediaPlayer1.URL = ""
         End If
 
         TraTrackValue = 0
