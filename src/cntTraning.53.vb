@@ -144,15 +144,13 @@ Partial Public Class cntTraning
 
                 Tra33QBMP(1) = My.Resources._9_3_hint_def
                 Tra33QBMP(2) = My.Resources._9_3_wayaku_def
-                ' On the last question, the score button's normal image is set instead of the next
-                ' button's. For example, with Tra33syutudaiMax 10, a Tra33qcnt of 9 counts as
-                ' last. Tra35NextTryBmp is then left as it was.
+                ' On the last question, the score button's normal image is set too. For example,
+                ' with Tra33syutudaiMax 10, a Tra33qcnt of 9 counts as last.
                 If Tra33qcnt >= Tra33syutudaiMax - 1 Then
                     '問題数をクリアしたら
                     Tra94seiseki_miniBmp = My.Resources._9_4_toSeiseki2_def
-                Else
-                    Tra35NextTryBmp = My.Resources._9_3_next_def
                 End If
+                Tra35NextTryBmp = My.Resources._9_3_next_def
 
 
                 ' Retry stays gray before the first question is done (Tra33qcnt below 1). The
