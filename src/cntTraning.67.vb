@@ -217,7 +217,7 @@ Partial Public Class cntTraning
                     End If
                     '改行しても超えるようなら再計測
                 End If
-            Loop
+            Loop Until Work11 <= 0
 
             '区切り位置から文末の長さを計測
             For j = Work11 To TraiKeyMax
@@ -261,7 +261,7 @@ Partial Public Class cntTraning
             ' offset that centres the row.
             Tra93BoxRect(0).X = 0
             '問題単語１レイル目用ブロック作成
-            For i = 1 To Work11 - 1
+            For i = 1 To Work11
                 Box = Graphi.MeasureString(TraQBoxStr(i), TxtMoji)
                 Select Case TraTxtLageMode
                     Case 1     '文字サイズ補正

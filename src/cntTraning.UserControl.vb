@@ -265,7 +265,7 @@ Partial Public Class cntTraning
                     End If
                 End If
 
-            Loop
+            Loop Until i <= 0
 
             'i 番目；から最後まで  ------------------------------------
             For kk = i To TraiKeyMax
@@ -302,7 +302,7 @@ Partial Public Class cntTraning
             Tra93BoxRect(kaigyoBox).X = 0
 
 
-            For kk = 1 To i - 1
+            For kk = 1 To i
                 sizeA = clgraphTmp.MeasureString(TraQBoxStr(kk), NewLogfont)
                 toBox = kk
                 Tra93BoxRect(toBox).Width = sizeA.Width
@@ -312,6 +312,7 @@ Partial Public Class cntTraning
             Next kk
 
             '折り返し「 」 ------------------------------------
+            sizeA = clgraphTmp.MeasureString(TraQBoxStr(i + 1), NewLogfont)
             toBox = i + 1
             Tra93BoxRect(toBox).Width = sizeA.Width
             Tra93BoxRect(toBox).Height = sizeA.Height
