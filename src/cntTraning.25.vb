@@ -264,7 +264,7 @@ Partial Public Class cntTraning
                         gP.DrawImage(MaruBmp, CInt(Tra33QRect(j).X + Tra33QRect(j).Width / 2 - MaruBmp.Width / 2), CInt(Tra33QRect(j).Y + Tra33QRect(j).Height / 2 - MaruBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
                     Case "×"
                         BatuBmp.MakeTransparent(Color.Yellow)
-                        gP.DrawImage(BatuBmp, CInt(Tra33QRect(j).X + Tra33QRect(j).Width / 2 - BatuBmp.Width / 2), CInt(Tra33QRect(j).Y + Tra33QRect(j).Height / 2 - BatuBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
+                        gP.DrawImage(BatuBmp, CInt(Tra33QRect(j).X + Tra33QRect(j).Width / 2 - BatuBmp.Width / 2), CInt(Tra33QRect(j).Y + Tra33QRect(j).Height / 2 - BatuBmp.Height / 2), BatuBmp.Width, BatuBmp.Height)
                 End Select
             End If
         Next

@@ -222,7 +222,7 @@ Partial Public Class cntTraning
                     myG1.DrawImage(MaruBmp, CInt(Me.Width / 2 - MaruBmp.Width / 2), CInt(Me.Height / 2 - MaruBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
                 Case "×"
                     BatuBmp.MakeTransparent(Color.Yellow)
-                    myG1.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), CInt(Me.Height / 2 - BatuBmp.Height / 2), MaruBmp.Width, MaruBmp.Height)
+                    myG1.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), CInt(Me.Height / 2 - BatuBmp.Height / 2), BatuBmp.Width, BatuBmp.Height)
             End Select
         End If
 

@@ -429,7 +429,7 @@ Color.FromArgb(64, 64, 64))
                     BatuBmp.MakeTransparent(Color.Yellow)
                     GraMen.DrawImage(BatuBmp, CInt(Me.Width / 2 - BatuBmp.Width / 2), _
                             CInt(Me.Height / 2 - BatuBmp.Height / 2), _
-                            MaruBmp.Width, MaruBmp.Height)
+                            BatuBmp.Width, BatuBmp.Height)
 
             End Select
         End If
