@@ -160,8 +160,8 @@ Partial Public Class cntTraning
         Else
             memBmpG.DrawString(TraDB2str(Tra33qcnt, 6, 0) + "    " + Tra33Hstr(1), fontSmN2, blackBrush, Tra33HRect(1))
         End If
-        ' Only the first line decides the squeeze. The second line gets the same scale.
-        SoSize = memBmpG.MeasureString(Tra33Hstr(0), fontSmN2)
+        ' The wider of the two lines decides the squeeze, as in 941.
+        SoSize = memBmpG.MeasureString(Tra33Hstr(0) + vbCrLf + Tra33Hstr(2), fontSmN2)
         If SoSize.Width > 480 Then
             memBmpG.TranslateTransform(Tra33HRect(2).X, Tra33HRect(2).Y)
             memBmpG.ScaleTransform(0.8, 1)
