@@ -147,17 +147,23 @@ Public Class AppliedTest
 
     <Test>
     Public Sub TypingTimeOverCountsAsWrongAndIsRecorded()
-        Dim tra As cntTraning = OpenApplied()
-        ClickIn(tra, "Tra21menuRect", 2)
-        WaitMode(tra, "A1")
-        ClickIn(tra, "Tra31subRect", 0)
-        WaitMode(tra, "A2")
-        StartThroughGuide(tra, "A3")
+        Dim tra As cntTraning = StartFirstCasualRule()
         tra.Timer1.Interval = 5                               ' the 20-second countdown, faster
         WaitMode(tra, "A4", 30)
         Assert.That(GetField(tra, "TraRimtTimeInt"), [Is].EqualTo(0))
         Assert.That(gUserDB.GetAnswered(4, 0, -1, -1, 1, 1), [Is].EqualTo(1))
         Assert.That(GetField(tra, "TraMatigaiInt"), [Is].EqualTo(1))
+    End Sub
+
+    <Test>
+    Public Sub BackTakesTheLastLetterOutOfTheAnswerBeforeItIsJudged()
+        Dim tra As cntTraning = StartFirstCasualRule()
+        For Each key As Keys In {Keys.G, Keys.O, Keys.N, Keys.N, Keys.A, Keys.Back, Keys.Return}
+            PressKey(tra, key)                                ' "gonna", then Back on its last box
+        Next
+        WaitMode(tra, "A4")
+        Assert.That(GetField(tra, "TraQaBox")(0), [Is].EqualTo("×"))
+        Assert.That(gUserDB.GetAnswered(4, 0, -1, -1, 1, 1), [Is].EqualTo(1))
     End Sub
 
     ''' <summary>
@@ -286,6 +292,17 @@ Public Class AppliedTest
         ClickIn(Contents, "TraMenuBtnRect", 2)
         WaitFor(Function() TypeOf Contents Is cntTraning AndAlso DirectCast(Contents, cntTraning).TraMode = "81")
         Return DirectCast(Contents, cntTraning)
+    End Function
+
+    ''' <summary>Logs a new learner in and starts the part typing of the first casual rule (A3).</summary>
+    Private Function StartFirstCasualRule() As cntTraning
+        Dim tra As cntTraning = OpenApplied()
+        ClickIn(tra, "Tra21menuRect", 2)
+        WaitMode(tra, "A1")
+        ClickIn(tra, "Tra31subRect", 0)
+        WaitMode(tra, "A2")
+        StartThroughGuide(tra, "A3")
+        Return tra
     End Function
 
     ''' <summary>Presses the part-typing start button, going through the guide popup when it opens.</summary>
