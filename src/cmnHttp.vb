@@ -44,16 +44,16 @@ Public Class cmnHttp
         End Using
 
         '応答を受信する
-        Dim redmine As String = ""
+        Dim responseText As String = ""
         Using resp As System.Net.WebResponse = req.GetResponse()
             Dim resStream As System.IO.Stream = resp.GetResponseStream()
             Using sr As New System.IO.StreamReader(resStream, utf8)
-                redmine = sr.ReadToEnd()
+                responseText = sr.ReadToEnd()
             End Using
         End Using
 
         ' Any reply that contains "true" anywhere counts as success.
-        If redmine Like "*true*" Then
+        If responseText Like "*true*" Then
             Return eResult.Success
         End If
 

@@ -12,7 +12,7 @@ Partial Public Class cntTraning
         Dim dbi As Integer
         Dim dbLevel As Integer
         Dim dbCntMax As Integer
-        Dim deavyArray As System.Collections.ArrayList
+        Dim tangoList As System.Collections.ArrayList
 
         '読み込み処理
         Dim db4str(300, 9) As String
@@ -23,20 +23,20 @@ Partial Public Class cntTraning
         dbi = 0
         For dbLevel = 1 To 4
             dbCntMax = gKitrDB.GetTeibanTangoQuestionNum(1, dbLevel)
-            deavyArray = gKitrDB.ReadTeibanTango(1, dbLevel)
-            ' The count query, not deavyArray.Count, bounds this loop, so the two must agree or
+            tangoList = gKitrDB.ReadTeibanTango(1, dbLevel)
+            ' The count query, not tangoList.Count, bounds this loop, so the two must agree or
             ' Item(i) throws.
             For i = 0 To dbCntMax - 1
-                db4str(dbi, 0) = deavyArray.Item(i).word.ToString
+                db4str(dbi, 0) = tangoList.Item(i).word.ToString
                 ' The correct answer plus the wrong ones: one wrong choice gives 2, two give 3,
                 ' stored as text.
-                db4str(dbi, 1) = CInt(deavyArray.Item(i).wrong.Length) + 1
+                db4str(dbi, 1) = CInt(tangoList.Item(i).wrong.Length) + 1
                 ' Every item needs at least one wrong choice; an empty array throws here.
-                db4str(dbi, 2) = deavyArray.Item(i).wrong(0).ToString
+                db4str(dbi, 2) = tangoList.Item(i).wrong(0).ToString
                 If db4str(dbi, 1) = 3 Then
-                    db4str(dbi, 3) = deavyArray.Item(i).wrong(1).ToString
+                    db4str(dbi, 3) = tangoList.Item(i).wrong(1).ToString
                 End If
-                db4str(dbi, 5) = deavyArray.Item(i).translation.ToString
+                db4str(dbi, 5) = tangoList.Item(i).translation.ToString
                 db4str(dbi, 6) = 1
                 db4str(dbi, 7) = dbLevel
                 ' 1-based position within this mode and level; GetTeibanTangoForNo below finds the
@@ -51,20 +51,20 @@ Partial Public Class cntTraning
         'Bunモードにコピー////////////////////////////////
         Dim dbLevelB As Integer
         Dim dbCntMaxB As Integer
-        Dim deavyArrayB As System.Collections.ArrayList
+        Dim tangoListB As System.Collections.ArrayList
 
         '読み込み処理
         For dbLevelB = 1 To 2
             dbCntMaxB = gKitrDB.GetTeibanTangoQuestionNum(2, dbLevelB)
-            deavyArrayB = gKitrDB.ReadTeibanTango(2, dbLevelB)
+            tangoListB = gKitrDB.ReadTeibanTango(2, dbLevelB)
             For i = 0 To dbCntMaxB - 1
-                db4str(dbi, 0) = deavyArrayB.Item(i).word.ToString
-                db4str(dbi, 1) = CInt(deavyArrayB.Item(i).wrong.Length) + 1
-                db4str(dbi, 2) = deavyArrayB.Item(i).wrong(0).ToString
+                db4str(dbi, 0) = tangoListB.Item(i).word.ToString
+                db4str(dbi, 1) = CInt(tangoListB.Item(i).wrong.Length) + 1
+                db4str(dbi, 2) = tangoListB.Item(i).wrong(0).ToString
                 If db4str(dbi, 1) = 3 Then
-                    db4str(dbi, 3) = deavyArrayB.Item(i).wrong(1).ToString
+                    db4str(dbi, 3) = tangoListB.Item(i).wrong(1).ToString
                 End If
-                db4str(dbi, 5) = deavyArrayB.Item(i).translation.ToString
+                db4str(dbi, 5) = tangoListB.Item(i).translation.ToString
                 db4str(dbi, 6) = 2
                 db4str(dbi, 7) = dbLevelB
                 db4str(dbi, 8) = i + 1
@@ -128,7 +128,7 @@ Partial Public Class cntTraning
         Dim dbi As Integer
         Dim dbLevel As Integer
         Dim dbCntMax As Integer
-        Dim deavyArray As System.Collections.ArrayList
+        Dim bunList As System.Collections.ArrayList
 
         '読み込み処理
         Dim db4str(300, 9) As String
@@ -139,16 +139,16 @@ Partial Public Class cntTraning
         dbi = 0
         For dbLevel = 1 To 4
             dbCntMax = gKitrDB.GetTeibanBunQuestionNum(1, dbLevel)
-            deavyArray = gKitrDB.ReadTeibanBun(1, dbLevel)
+            bunList = gKitrDB.ReadTeibanBun(1, dbLevel)
             For i = 0 To dbCntMax - 1
-                db4str(dbi, 0) = deavyArray.Item(i).word.ToString
-                db4str(dbi, 1) = CInt(deavyArray.Item(i).wrong.Length) + 1
-                db4str(dbi, 2) = deavyArray.Item(i).wrong(0).ToString
+                db4str(dbi, 0) = bunList.Item(i).word.ToString
+                db4str(dbi, 1) = CInt(bunList.Item(i).wrong.Length) + 1
+                db4str(dbi, 2) = bunList.Item(i).wrong(0).ToString
                 If db4str(dbi, 1) = 3 Then
-                    db4str(dbi, 3) = deavyArray.Item(i).wrong(1).ToString
+                    db4str(dbi, 3) = bunList.Item(i).wrong(1).ToString
                 End If
-                db4str(dbi, 4) = deavyArray.Item(i).sentence.ToString
-                db4str(dbi, 5) = deavyArray.Item(i).translation.ToString
+                db4str(dbi, 4) = bunList.Item(i).sentence.ToString
+                db4str(dbi, 5) = bunList.Item(i).translation.ToString
                 db4str(dbi, 6) = 1
                 db4str(dbi, 7) = dbLevel
                 db4str(dbi, 8) = i + 1
@@ -160,21 +160,21 @@ Partial Public Class cntTraning
         'Bunモードにコピー////////////////////////////////
         Dim dbLevelB As Integer
         Dim dbCntMaxB As Integer
-        Dim deavyArrayB As System.Collections.ArrayList
+        Dim bunListB As System.Collections.ArrayList
 
         '読み込み処理
         For dbLevelB = 1 To 2
             dbCntMaxB = gKitrDB.GetTeibanBunQuestionNum(2, dbLevelB)
-            deavyArrayB = gKitrDB.ReadTeibanBun(2, dbLevelB)
+            bunListB = gKitrDB.ReadTeibanBun(2, dbLevelB)
             For i = 0 To dbCntMaxB - 1
-                db4str(dbi, 0) = deavyArrayB.Item(i).word.ToString
-                db4str(dbi, 1) = CInt(deavyArrayB.Item(i).wrong.Length) + 1
-                db4str(dbi, 2) = deavyArrayB.Item(i).wrong(0).ToString
+                db4str(dbi, 0) = bunListB.Item(i).word.ToString
+                db4str(dbi, 1) = CInt(bunListB.Item(i).wrong.Length) + 1
+                db4str(dbi, 2) = bunListB.Item(i).wrong(0).ToString
                 If db4str(dbi, 1) = 3 Then
-                    db4str(dbi, 3) = deavyArrayB.Item(i).wrong(1).ToString
+                    db4str(dbi, 3) = bunListB.Item(i).wrong(1).ToString
                 End If
-                db4str(dbi, 4) = deavyArrayB.Item(i).sentence.ToString
-                db4str(dbi, 5) = deavyArrayB.Item(i).translation.ToString
+                db4str(dbi, 4) = bunListB.Item(i).sentence.ToString
+                db4str(dbi, 5) = bunListB.Item(i).translation.ToString
                 db4str(dbi, 6) = 2
                 db4str(dbi, 7) = dbLevelB
                 db4str(dbi, 8) = i + 1

@@ -375,13 +375,13 @@ Partial Public Class cntTraning
         Dim strLength As Integer
         Dim i As Integer
 
-        Dim fooBox As Boolean
-        Dim fooBoxNo As Integer
+        Dim inBracket As Boolean
+        Dim iconNo As Integer
 
         '一旦すべて空白アイコンにする
-        For fooBoxNo = 0 To 7
-            TraTargetIconBMP(fooBoxNo) = My.Resources.taget_Icon__blank
-        Next fooBoxNo
+        For iconNo = 0 To 7
+            TraTargetIconBMP(iconNo) = My.Resources.taget_Icon__blank
+        Next iconNo
 
         ''-----------ターゲットの読み込み
         Dim Targalist As ArrayList = gKitrDB.GetTarget(1, TraCategoryInt)
@@ -477,9 +477,9 @@ Partial Public Class cntTraning
             ' bracket, so "[æ][s]" yields two icons. Characters outside brackets are ignored.
             Select Case TextChar
                 Case "["
-                    fooBox = True
+                    inBracket = True
                 Case "]"
-                    fooBox = False
+                    inBracket = False
                     Select Case TextMoji
                         Case "æ"
                             TraTargetIconBMP(TraTargetIconCnt) = My.Resources.taget_Icon__b_ae
@@ -576,7 +576,7 @@ Partial Public Class cntTraning
                     End Select
 
                 Case Else
-                    If fooBox = True Then
+                    If inBracket = True Then
                         TextMoji = TextMoji & TextChar
                     End If
             End Select

@@ -582,14 +582,14 @@ Partial Public Class cntTraning
 
 
         'ターゲットベース(左右)
-        Dim kaw As Bitmap = My.Resources.target_baseA
+        Dim targetBaseBmp As Bitmap = My.Resources.target_baseA
         ' The two base images sit flush outside TraTargetIconBaseRect. A ends at its left edge,
         ' and B starts at its right edge.
-        offg.DrawImage(kaw, TraTargetIconBaseRect.X - kaw.Width, TraTargetIconBaseRect.Y, kaw.Width, kaw.Height)
-        kaw.Dispose()
-        kaw = My.Resources.target_baseB
-        offg.DrawImage(kaw, TraTargetIconBaseRect.X + TraTargetIconBaseRect.Width, TraTargetIconBaseRect.Y, kaw.Width, kaw.Height)
-        kaw.Dispose()
+        offg.DrawImage(targetBaseBmp, TraTargetIconBaseRect.X - targetBaseBmp.Width, TraTargetIconBaseRect.Y, targetBaseBmp.Width, targetBaseBmp.Height)
+        targetBaseBmp.Dispose()
+        targetBaseBmp = My.Resources.target_baseB
+        offg.DrawImage(targetBaseBmp, TraTargetIconBaseRect.X + TraTargetIconBaseRect.Width, TraTargetIconBaseRect.Y, targetBaseBmp.Width, targetBaseBmp.Height)
+        targetBaseBmp.Dispose()
         For i = 0 To TraTargetIconCnt - 1
             'ターゲット?
             offg.DrawImage(TraTargetIconBMP(i), TraTargetIconRect(i))

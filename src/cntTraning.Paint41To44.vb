@@ -341,7 +341,7 @@ Partial Public Class cntTraning
         ' For class 2 the sentence is split around the last "(" and the last ")". The part between
         ' them is hidden behind a grey box, and the brackets themselves are not drawn.
         If TraClassInt = 2 Then
-            Dim morag(2) As String
+            Dim parts(2) As String
             '「」の位置
             Pos1 = Len(Tra33Musikuistr)
             Dim sizkakko1 As SizeF
@@ -361,28 +361,28 @@ Partial Public Class cntTraning
 
             ' The string must contain "(" before ")". Otherwise Mid gets a negative length and
             ' throws. For "I (am) here": Pos2=3, Pos3=6, Pos1=11, giving "I ", "am" and " here".
-            morag(0) = Mid(Tra33Musikuistr, 1, Pos2 - 1)
-            morag(1) = Mid(Tra33Musikuistr, Pos2 + 1, Pos3 - Pos2 - 1)
-            morag(2) = Mid(Tra33Musikuistr, Pos3 + 1, Pos1 - Pos3)
+            parts(0) = Mid(Tra33Musikuistr, 1, Pos2 - 1)
+            parts(1) = Mid(Tra33Musikuistr, Pos2 + 1, Pos3 - Pos2 - 1)
+            parts(2) = Mid(Tra33Musikuistr, Pos3 + 1, Pos1 - Pos3)
 
             sizkakko1 = New SizeF
             sizkakko2 = New SizeF
             sizkakko3 = New SizeF
 
-            sizkakko1 = myGrph.MeasureString(morag(0), MyFont30)
-            sizkakko2 = myGrph.MeasureString(morag(1), MyFont30)
-            sizkakko3 = myGrph.MeasureString(morag(2), MyFont30)
+            sizkakko1 = myGrph.MeasureString(parts(0), MyFont30)
+            sizkakko2 = myGrph.MeasureString(parts(1), MyFont30)
+            sizkakko3 = myGrph.MeasureString(parts(2), MyFont30)
 
 
             ' Tra33MusikuiRect.X is the horizontal centre of the whole line. With X=400 and part
             ' widths 100+60+140, drawing starts at 250.
             startPos = CInt(Tra33MusikuiRect.X - (sizkakko1.Width + sizkakko2.Width + sizkakko3.Width) / 2)
 
-            myGrph.DrawString(morag(0), MyFont30, MyBrush2, startPos, Tra33MusikuiRect.Y)
+            myGrph.DrawString(parts(0), MyFont30, MyBrush2, startPos, Tra33MusikuiRect.Y)
             ' The grey box takes the hidden part's measured size, so the last part starts right
             ' after it, at startPos + width1 + width2.
             myGrph.FillRectangle(MyBrush3, startPos + sizkakko1.Width, Tra33MusikuiRect.Y, sizkakko2.Width, sizkakko2.Height)
-            myGrph.DrawString(morag(2), MyFont30, MyBrush2, startPos + sizkakko1.Width + sizkakko2.Width, Tra33MusikuiRect.Y)
+            myGrph.DrawString(parts(2), MyFont30, MyBrush2, startPos + sizkakko1.Width + sizkakko2.Width, Tra33MusikuiRect.Y)
 
         End If
 

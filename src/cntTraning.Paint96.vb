@@ -156,10 +156,10 @@ Partial Class cntTraning
         ogh.DrawImage(TramenuClassBMP, CInt(Me.Width / 2 - (TramenuClassBMP.Width / 2)), 88, TramenuClassBMP.Width, TramenuClassBMP.Height)
         ogh.DrawImage(TramenuMaruNoBMP, CInt(Me.Width / 2 - (TramenuClassBMP.Width / 2)) + TramenuClassBMP.Width, 86, TramenuMaruNoBMP.Width, TramenuMaruNoBMP.Height)
 
-        Dim tmptmpbmp As Bitmap = My.Resources._9_5_title_ideomC
+        Dim titleBmp As Bitmap = My.Resources._9_5_title_ideomC
 
-        ogh.DrawImage(tmptmpbmp, CInt(Me.Width / 2 - (TramenuClassBMP.Width / 2)) + TramenuClassBMP.Width + TramenuMaruNoBMP.Width, 88, tmptmpbmp.Width, tmptmpbmp.Height)
-        tmptmpbmp.Dispose()
+        ogh.DrawImage(titleBmp, CInt(Me.Width / 2 - (TramenuClassBMP.Width / 2)) + TramenuClassBMP.Width + TramenuMaruNoBMP.Width, 88, titleBmp.Width, titleBmp.Height)
+        titleBmp.Dispose()
 
         ogh.DrawImage(Tra95ToMenuBmp, Tra95ToMenuRect)
         ogh.DrawImage(Tra95ToSelectBmp, Tra95ToSelectRect)

@@ -12,7 +12,7 @@ Partial Public Class cntTraning
         Dim cnt As Integer
 
         Dim box As ArrayList
-        Dim bikou37 As New System.Random
+        Dim shuffleRnd As New System.Random
 
         ' Builds exactly ten questions: eight from the group 1 pool plus two fixed rows from group
         ' 2. Rows 0 to 9 of sozaiDRAND are filled by fixed indexes, so this count has to stay 10.
@@ -41,23 +41,23 @@ Partial Public Class cntTraning
                 ' The random pool joins units 1 to 4 of group 1 into one list, so column 6 records
                 ' which unit each row came from.
                 For cnt3 = 1 To 4
-                    Dim poons As Integer
-                    poons = gKitrDB.GetTeibanTangoQuestionNum(1, cnt3)
-                    Dim boni As ArrayList
-                    boni = gKitrDB.ReadTeibanTango(1, cnt3)
+                    Dim unitQuestionNum As Integer
+                    unitQuestionNum = gKitrDB.GetTeibanTangoQuestionNum(1, cnt3)
+                    Dim unitList As ArrayList
+                    unitList = gKitrDB.ReadTeibanTango(1, cnt3)
 
-                    For cnt = 0 To poons - 1
+                    For cnt = 0 To unitQuestionNum - 1
                         ' Columns 0 and 1 are written before the choice-count test. A rejected
                         ' item leaves its word and count in row k until the next kept item
                         ' overwrites them, so only rows 0 to k-1 are complete.
-                        sozaiDterm(k, 0) = boni.Item(cnt).word.ToString
+                        sozaiDterm(k, 0) = unitList.Item(cnt).word.ToString
                         ' The choice count is the wrong answers plus the correct one: wrong.Length
                         ' 1 gives "2" and 2 gives "3". It is stored as a string, and the next line
                         ' compares it with an integer through implicit conversion.
-                        sozaiDterm(k, 1) = CInt(boni.Item(cnt).wrong.Length) + 1
+                        sozaiDterm(k, 1) = CInt(unitList.Item(cnt).wrong.Length) + 1
                         If (sozaiDterm(k, 1)) = 2 Then
-                            sozaiDterm(k, 2) = boni.Item(cnt).wrong(0).ToString
-                            sozaiDterm(k, 5) = boni.Item(cnt).translation.ToString
+                            sozaiDterm(k, 2) = unitList.Item(cnt).wrong(0).ToString
+                            sozaiDterm(k, 5) = unitList.Item(cnt).translation.ToString
                             sozaiDterm(k, 6) = cnt3
                             sozaiDterm(k, 7) = -1
                             ' cnt + 1 counts every item read, including the ones the filter drops.
@@ -117,18 +117,18 @@ Partial Public Class cntTraning
                 'ランダム用の素材
                 k = 0
                 For cnt3 = 1 To 4
-                    Dim poons As Integer
-                    poons = gKitrDB.GetTeibanTangoQuestionNum(1, cnt3)
-                    Dim boni As ArrayList
-                    boni = gKitrDB.ReadTeibanTango(1, cnt3)
+                    Dim unitQuestionNum As Integer
+                    unitQuestionNum = gKitrDB.GetTeibanTangoQuestionNum(1, cnt3)
+                    Dim unitList As ArrayList
+                    unitList = gKitrDB.ReadTeibanTango(1, cnt3)
 
-                    For cnt = 0 To poons - 1
-                        sozaiDterm(k, 0) = boni.Item(cnt).word.ToString
-                        sozaiDterm(k, 1) = CInt(boni.Item(cnt).wrong.Length) + 1
+                    For cnt = 0 To unitQuestionNum - 1
+                        sozaiDterm(k, 0) = unitList.Item(cnt).word.ToString
+                        sozaiDterm(k, 1) = CInt(unitList.Item(cnt).wrong.Length) + 1
                         If (sozaiDterm(k, 1)) = 3 Then
-                            sozaiDterm(k, 2) = boni.Item(cnt).wrong(0).ToString
-                            sozaiDterm(k, 3) = boni.Item(cnt).wrong(1).ToString
-                            sozaiDterm(k, 5) = boni.Item(cnt).translation.ToString
+                            sozaiDterm(k, 2) = unitList.Item(cnt).wrong(0).ToString
+                            sozaiDterm(k, 3) = unitList.Item(cnt).wrong(1).ToString
+                            sozaiDterm(k, 5) = unitList.Item(cnt).translation.ToString
                             sozaiDterm(k, 6) = cnt3
                             sozaiDterm(k, 7) = -1
                             sozaiDterm(k, 8) = cnt + 1
@@ -184,19 +184,19 @@ Partial Public Class cntTraning
                 'ランダム用の素材
                 k = 0
                 For cnt3 = 1 To 4
-                    Dim poons As Integer
-                    poons = gKitrDB.GetTeibanBunQuestionNum(1, cnt3)
-                    Dim boni As ArrayList
-                    boni = gKitrDB.ReadTeibanBun(1, cnt3)
+                    Dim unitQuestionNum As Integer
+                    unitQuestionNum = gKitrDB.GetTeibanBunQuestionNum(1, cnt3)
+                    Dim unitList As ArrayList
+                    unitList = gKitrDB.ReadTeibanBun(1, cnt3)
 
-                    For cnt = 0 To poons - 1
-                        sozaiDterm(k, 0) = boni.Item(cnt).word.ToString
-                        sozaiDterm(k, 1) = CInt(boni.Item(cnt).wrong.Length) + 1
+                    For cnt = 0 To unitQuestionNum - 1
+                        sozaiDterm(k, 0) = unitList.Item(cnt).word.ToString
+                        sozaiDterm(k, 1) = CInt(unitList.Item(cnt).wrong.Length) + 1
                         If (sozaiDterm(k, 1)) = 2 Then
-                            sozaiDterm(k, 2) = boni.Item(cnt).wrong(0).ToString
+                            sozaiDterm(k, 2) = unitList.Item(cnt).wrong(0).ToString
 
-                            sozaiDterm(k, 4) = boni.Item(cnt).sentence.ToString
-                            sozaiDterm(k, 5) = boni.Item(cnt).translation.ToString
+                            sozaiDterm(k, 4) = unitList.Item(cnt).sentence.ToString
+                            sozaiDterm(k, 5) = unitList.Item(cnt).translation.ToString
                             sozaiDterm(k, 6) = cnt3
                             sozaiDterm(k, 7) = -1
                             sozaiDterm(k, 8) = cnt + 1
@@ -251,21 +251,21 @@ Partial Public Class cntTraning
                 'ランダム用の素材
                 k = 0
                 For cnt3 = 1 To 4
-                    Dim poons As Integer
-                    poons = gKitrDB.GetTeibanBunQuestionNum(1, cnt3)
-                    Dim boni As ArrayList
-                    boni = gKitrDB.ReadTeibanBun(1, cnt3)
+                    Dim unitQuestionNum As Integer
+                    unitQuestionNum = gKitrDB.GetTeibanBunQuestionNum(1, cnt3)
+                    Dim unitList As ArrayList
+                    unitList = gKitrDB.ReadTeibanBun(1, cnt3)
 
-                    For cnt = 0 To poons - 1
-                        sozaiDterm(k, 0) = boni.Item(cnt).word.ToString
-                        sozaiDterm(k, 1) = CInt(boni.Item(cnt).wrong.Length) + 1
+                    For cnt = 0 To unitQuestionNum - 1
+                        sozaiDterm(k, 0) = unitList.Item(cnt).word.ToString
+                        sozaiDterm(k, 1) = CInt(unitList.Item(cnt).wrong.Length) + 1
                         ' Category 4 keeps three-choice items in the random pool but two-choice
                         ' items in the fps and quiz pools, so the ten questions mix both kinds.
                         If (sozaiDterm(k, 1)) = 3 Then
-                            sozaiDterm(k, 2) = boni.Item(cnt).wrong(0).ToString
-                            sozaiDterm(k, 3) = boni.Item(cnt).wrong(1).ToString
-                            sozaiDterm(k, 4) = boni.Item(cnt).sentence.ToString
-                            sozaiDterm(k, 5) = boni.Item(cnt).translation.ToString
+                            sozaiDterm(k, 2) = unitList.Item(cnt).wrong(0).ToString
+                            sozaiDterm(k, 3) = unitList.Item(cnt).wrong(1).ToString
+                            sozaiDterm(k, 4) = unitList.Item(cnt).sentence.ToString
+                            sozaiDterm(k, 5) = unitList.Item(cnt).translation.ToString
                             sozaiDterm(k, 6) = cnt3
                             sozaiDterm(k, 7) = -1
                             sozaiDterm(k, 8) = cnt + 1
@@ -323,19 +323,19 @@ Partial Public Class cntTraning
                 'ランダム用の素材
                 k = 0
                 For cnt3 = 1 To 4
-                    Dim poons As Integer
-                    poons = gKitrDB.GetTeibanBunQuestionNum(1, cnt3)
-                    Dim boni As ArrayList
-                    boni = gKitrDB.ReadTeibanBun(1, cnt3)
+                    Dim unitQuestionNum As Integer
+                    unitQuestionNum = gKitrDB.GetTeibanBunQuestionNum(1, cnt3)
+                    Dim unitList As ArrayList
+                    unitList = gKitrDB.ReadTeibanBun(1, cnt3)
 
-                    For cnt = 0 To poons - 1
-                        sozaiDterm(k, 0) = boni.Item(cnt).word.ToString
-                        sozaiDterm(k, 1) = CInt(boni.Item(cnt).wrong.Length) + 1
+                    For cnt = 0 To unitQuestionNum - 1
+                        sozaiDterm(k, 0) = unitList.Item(cnt).word.ToString
+                        sozaiDterm(k, 1) = CInt(unitList.Item(cnt).wrong.Length) + 1
                         If (sozaiDterm(k, 1)) = 3 Then
-                            sozaiDterm(k, 2) = boni.Item(cnt).wrong(0).ToString
-                            sozaiDterm(k, 3) = boni.Item(cnt).wrong(1).ToString
-                            sozaiDterm(k, 4) = boni.Item(cnt).sentence.ToString
-                            sozaiDterm(k, 5) = boni.Item(cnt).translation.ToString
+                            sozaiDterm(k, 2) = unitList.Item(cnt).wrong(0).ToString
+                            sozaiDterm(k, 3) = unitList.Item(cnt).wrong(1).ToString
+                            sozaiDterm(k, 4) = unitList.Item(cnt).sentence.ToString
+                            sozaiDterm(k, 5) = unitList.Item(cnt).translation.ToString
                             sozaiDterm(k, 6) = cnt3
                             sozaiDterm(k, 7) = -1
                             sozaiDterm(k, 8) = cnt + 1
@@ -392,20 +392,20 @@ Partial Public Class cntTraning
         Dim kakruC As Integer
         Dim ArrayNo As Integer
 
-        Dim tktk As Integer
+        Dim swapNo As Integer
 
         '少なければ少ない分に応じて混ぜる最大を制限する
         For cn3 = DA0 To 50
             ' Random.Next(k) returns 0 to k-1, so only complete rows are swapped. With k = 0 it
             ' returns 0 and only swaps row 0 with itself. A pass may also draw the same row twice.
-            ArrayNo = bikou37.Next(k)
+            ArrayNo = shuffleRnd.Next(k)
             Threading.Thread.Sleep(1)
-            tktk = bikou37.Next(k)
+            swapNo = shuffleRnd.Next(k)
 
             For cnt = 0 To 9
                 memory(cnt) = sozaiDterm(ArrayNo, cnt)
-                sozaiDterm(ArrayNo, cnt) = sozaiDterm(tktk, cnt)
-                sozaiDterm(tktk, cnt) = memory(cnt)
+                sozaiDterm(ArrayNo, cnt) = sozaiDterm(swapNo, cnt)
+                sozaiDterm(swapNo, cnt) = memory(cnt)
             Next
         Next
         '問題数4問ちょうどのものをトランクスタイルに入れ込み問題数最大での問題に余りは除外される
@@ -428,26 +428,26 @@ Partial Public Class cntTraning
         '少なければ少ない分に応じて混ぜる最大を制限する
         For cn3 = DA0 To 50
             ' Shuffles the fps pool within its k2 kept rows.
-            ArrayNo = bikou37.Next(k2)
+            ArrayNo = shuffleRnd.Next(k2)
             Threading.Thread.Sleep(1)
-            tktk = bikou37.Next(k2)
+            swapNo = shuffleRnd.Next(k2)
 
             For cnt = 0 To 9
                 memory(cnt) = sozaiDfps(ArrayNo, cnt)
-                sozaiDfps(ArrayNo, cnt) = sozaiDfps(tktk, cnt)
-                sozaiDfps(tktk, cnt) = memory(cnt)
+                sozaiDfps(ArrayNo, cnt) = sozaiDfps(swapNo, cnt)
+                sozaiDfps(swapNo, cnt) = memory(cnt)
             Next
         Next
         For cnt = 0 To 50
             ' Shuffles the quiz pool within its k3 kept rows.
-            ArrayNo = bikou37.Next(k3)
+            ArrayNo = shuffleRnd.Next(k3)
             Threading.Thread.Sleep(1)
-            tktk = bikou37.Next(k3)
+            swapNo = shuffleRnd.Next(k3)
 
             For cnt3 = 0 To 9
                 memory(cnt3) = sozaiDTR(ArrayNo, cnt3)
-                sozaiDTR(ArrayNo, cnt3) = sozaiDTR(tktk, cnt3)
-                sozaiDTR(tktk, cnt3) = memory(cnt3)
+                sozaiDTR(ArrayNo, cnt3) = sozaiDTR(swapNo, cnt3)
+                sozaiDTR(swapNo, cnt3) = memory(cnt3)
             Next
         Next
         '//RANDトランク用の8番9番にFPSとトランクの素材
@@ -507,13 +507,13 @@ Partial Public Class cntTraning
         For cnt = 0 To 50
             ' Next(10) reaches all ten rows, so the two fps and quiz questions in rows 8 and 9 end
             ' up at random places rather than always last.
-            ArrayNo = bikou37.Next(10)
+            ArrayNo = shuffleRnd.Next(10)
             Threading.Thread.Sleep(1)
-            tktk = bikou37.Next(10)
+            swapNo = shuffleRnd.Next(10)
             For cnt3 = 0 To 9
                 memory(cnt3) = sozaiDRAND(ArrayNo, cnt3)
-                sozaiDRAND(ArrayNo, cnt3) = sozaiDRAND(tktk, cnt3)
-                sozaiDRAND(tktk, cnt3) = memory(cnt3)
+                sozaiDRAND(ArrayNo, cnt3) = sozaiDRAND(swapNo, cnt3)
+                sozaiDRAND(swapNo, cnt3) = memory(cnt3)
             Next
         Next
         '/*ここで性格別の出題問題10の出題を決める

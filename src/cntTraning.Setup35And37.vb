@@ -331,8 +331,8 @@ Partial Public Class cntTraning
 
         Dim DouyouDBStr() As String
 
-        Dim Test As System.Collections.ArrayList
-        Dim CSVPlayer As System.Collections.ArrayList 'CSV
+        Dim tangoList As System.Collections.ArrayList
+        Dim wordInfo As System.Collections.ArrayList
         Dim TmpStr(,) As String
 
         Dim rnd1 As New System.Random
@@ -347,22 +347,22 @@ Partial Public Class cntTraning
 
         Tra33syutudaiMax = gKitrDB.GetKisoTangoQuestionNum(1, TraCategoryInt, TraMaruNoInt)
 
-        Test = gKitrDB.ReadKisoTango(1, TraCategoryInt, TraMaruNoInt)
+        tangoList = gKitrDB.ReadKisoTango(1, TraCategoryInt, TraMaruNoInt)
 
         ' Holds at most 100 questions; Tra33syutudaiMax above 100 overflows this array.
         ReDim TmpStr(99, 8)
         tmpQCNT = 0
 
         For cntr1 = 0 To Tra33syutudaiMax - 1
-            TmpStr(tmpQCNT, 0) = Test(cntr1).word.ToString
+            TmpStr(tmpQCNT, 0) = tangoList(cntr1).word.ToString
             ' Stores the number of choices, 2 or 3, as text; column 3 is filled only when there
             ' are 3.
-            TmpStr(tmpQCNT, 1) = CInt(Test(cntr1).wrong.Length) + 1
-            TmpStr(tmpQCNT, 2) = Test(cntr1).wrong(0).ToString
+            TmpStr(tmpQCNT, 1) = CInt(tangoList(cntr1).wrong.Length) + 1
+            TmpStr(tmpQCNT, 2) = tangoList(cntr1).wrong(0).ToString
             If TmpStr(tmpQCNT, 1) = 3 Then
-                TmpStr(tmpQCNT, 3) = Test(cntr1).wrong(1).ToString
+                TmpStr(tmpQCNT, 3) = tangoList(cntr1).wrong(1).ToString
             End If
-            TmpStr(tmpQCNT, 5) = Test(cntr1).translation.ToString
+            TmpStr(tmpQCNT, 5) = tangoList(cntr1).translation.ToString
 
             TmpStr(tmpQCNT, 6) = TraCategoryInt
             TmpStr(tmpQCNT, 7) = TraMaruNoInt
@@ -402,30 +402,30 @@ Partial Public Class cntTraning
         Next
 
         For cntr1 = 0 To Tra33syutudaiMax - 1
-            ' Each word must be in the database: an empty result makes CSVPlayer(0) throw.
-            CSVPlayer = gKitrDB.GetKisoTangoForWord(LCase(TraDB2str(cntr1, 4, 0)))
-            TraDB2str(cntr1, 5, 0) = "【" & CSVPlayer(0).ipa.ToString & "】"
-            TraDB2str(cntr1, 6, 0) = CSVPlayer(0).translation.ToString
+            ' Each word must be in the database: an empty result makes wordInfo(0) throw.
+            wordInfo = gKitrDB.GetKisoTangoForWord(LCase(TraDB2str(cntr1, 4, 0)))
+            TraDB2str(cntr1, 5, 0) = "【" & wordInfo(0).ipa.ToString & "】"
+            TraDB2str(cntr1, 6, 0) = wordInfo(0).translation.ToString
             ' The paths are relative, so they resolve against the process's current directory.
-            TraDB2str(cntr1, 2, 0) = ".\kiTR\1juyo\tangoM\" & CSVPlayer(0).file.ToString & ".wma"
-            TraDB2str(cntr1, 3, 0) = ".\kiTR\1juyo\tangoF\" & CSVPlayer(0).file.ToString & ".wma"
-            TraDB2str(cntr1, 7, 0) = ".\kiTR\3visual\" & CSVPlayer(0).file.ToString & ".wmv"
+            TraDB2str(cntr1, 2, 0) = ".\kiTR\1juyo\tangoM\" & wordInfo(0).file.ToString & ".wma"
+            TraDB2str(cntr1, 3, 0) = ".\kiTR\1juyo\tangoF\" & wordInfo(0).file.ToString & ".wma"
+            TraDB2str(cntr1, 7, 0) = ".\kiTR\3visual\" & wordInfo(0).file.ToString & ".wmv"
 
-            CSVPlayer = gKitrDB.GetKisoTangoForWord(LCase(TraDB2str(cntr1, 4, 1)))
-            TraDB2str(cntr1, 5, 1) = "【" & CSVPlayer(0).ipa.ToString & "】"
-            TraDB2str(cntr1, 6, 1) = CSVPlayer(0).translation.ToString
-            TraDB2str(cntr1, 2, 1) = ".\kiTR\1juyo\tangoM\" & CSVPlayer(0).file.ToString & ".wma"
-            TraDB2str(cntr1, 3, 1) = ".\kiTR\1juyo\tangoF\" & CSVPlayer(0).file.ToString & ".wma"
-            TraDB2str(cntr1, 7, 1) = ".\kiTR\3visual\" & CSVPlayer(0).file.ToString & ".wmv"
+            wordInfo = gKitrDB.GetKisoTangoForWord(LCase(TraDB2str(cntr1, 4, 1)))
+            TraDB2str(cntr1, 5, 1) = "【" & wordInfo(0).ipa.ToString & "】"
+            TraDB2str(cntr1, 6, 1) = wordInfo(0).translation.ToString
+            TraDB2str(cntr1, 2, 1) = ".\kiTR\1juyo\tangoM\" & wordInfo(0).file.ToString & ".wma"
+            TraDB2str(cntr1, 3, 1) = ".\kiTR\1juyo\tangoF\" & wordInfo(0).file.ToString & ".wma"
+            TraDB2str(cntr1, 7, 1) = ".\kiTR\3visual\" & wordInfo(0).file.ToString & ".wmv"
 
             ' Under Option Strict Off the stored text is compared as a number, so "3" equals 3.
             If TraDB2str(cntr1, 1, 0) = 3 Then
-                CSVPlayer = gKitrDB.GetKisoTangoForWord(LCase(TraDB2str(cntr1, 4, 2)))
-                TraDB2str(cntr1, 5, 2) = "【" & CSVPlayer(0).ipa.ToString & "】"
-                TraDB2str(cntr1, 6, 2) = CSVPlayer(0).translation.ToString
-                TraDB2str(cntr1, 2, 2) = ".\kiTR\1juyo\tangoM\" & CSVPlayer(0).file.ToString & ".wma"
-                TraDB2str(cntr1, 3, 2) = ".\kiTR\1juyo\tangoF\" & CSVPlayer(0).file.ToString & ".wma"
-                TraDB2str(cntr1, 7, 2) = ".\kiTR\3visual\" & CSVPlayer(0).file.ToString & ".wmv"
+                wordInfo = gKitrDB.GetKisoTangoForWord(LCase(TraDB2str(cntr1, 4, 2)))
+                TraDB2str(cntr1, 5, 2) = "【" & wordInfo(0).ipa.ToString & "】"
+                TraDB2str(cntr1, 6, 2) = wordInfo(0).translation.ToString
+                TraDB2str(cntr1, 2, 2) = ".\kiTR\1juyo\tangoM\" & wordInfo(0).file.ToString & ".wma"
+                TraDB2str(cntr1, 3, 2) = ".\kiTR\1juyo\tangoF\" & wordInfo(0).file.ToString & ".wma"
+                TraDB2str(cntr1, 7, 2) = ".\kiTR\3visual\" & wordInfo(0).file.ToString & ".wmv"
 
             End If
         Next

@@ -76,10 +76,10 @@ Partial Public Class cntTraning
         Dim Gray146Gray As New SolidBrush(Color.Gray) '汎用
         Dim LightGrayGreenBrush As New SolidBrush(Color.LightGreen)
         Dim SteelBlueBrush As New SolidBrush(Color.SteelBlue)
-        Dim BTUPennkku As New SolidBrush(Color.Pink)
-        Dim BIUddrame As New SolidBrush(Color.Cyan)
-        Dim HakaironeBrush As New SolidBrush(Color.Orange)
-        Dim KojisumitonBrush As New SolidBrush(Color.Red)
+        Dim PinkBrush As New SolidBrush(Color.Pink)
+        Dim CyanBrush As New SolidBrush(Color.Cyan)
+        Dim OrangeBrush As New SolidBrush(Color.Orange)
+        Dim RedBrush As New SolidBrush(Color.Red)
 
         ' Everything is composed on this off-screen bitmap first and copied to the control in a
         ' single DrawImage.
@@ -120,7 +120,7 @@ Partial Public Class cntTraning
         ' Below 100 tenths, meaning under 10.0 seconds, the time is drawn with the red brush
         ' instead of gray.
         If TraRimtTimeInt < 100 Then '' 残り時間が少なければ赤くする
-            buf.DrawString(sEx2sec & ":" & sEx1sec, Lbl5Font, KojisumitonBrush, TraQcntRect(3).X, TraQcntRect(3).Y, sf) '残り時間()sx1x:sx1y
+            buf.DrawString(sEx2sec & ":" & sEx1sec, Lbl5Font, RedBrush, TraQcntRect(3).X, TraQcntRect(3).Y, sf) '残り時間()sx1x:sx1y
         Else
             buf.DrawString(sEx2sec & ":" & sEx1sec, Lbl5Font, Gray64Gray, TraQcntRect(3).X, TraQcntRect(3).Y, sf) '残り時間()sx1x:sx1y
         End If
@@ -171,7 +171,7 @@ Partial Public Class cntTraning
                         Case " " '空白
                         Case ".", "!", "?" '。、！。？
                             MojiSizeSF = buf.MeasureString(TraQBoxStr(strBox), Lbl3Font)
-                            buf.DrawString(TraQBoxStr(strBox), Lbl3Font, KojisumitonBrush, CInt(Tra93ZeroRect.X + Tra93BoxRect(strBox).X + CInt(Tra93BoxRect(strBox).Width / 2 - MojiSizeSF.Width / 2)), CInt(Tra93BoxRect(strBox).Y))
+                            buf.DrawString(TraQBoxStr(strBox), Lbl3Font, RedBrush, CInt(Tra93ZeroRect.X + Tra93BoxRect(strBox).X + CInt(Tra93BoxRect(strBox).Width / 2 - MojiSizeSF.Width / 2)), CInt(Tra93BoxRect(strBox).Y))
                         Case Else
 
                             MojiSizeSF = buf.MeasureString(TraQBoxStr(strBox), Lbl3Font)
@@ -183,7 +183,7 @@ Partial Public Class cntTraning
                             If TraABoxStr(strBox) = TraQBoxStr(strBox) Then '正解なら
                                 buf.DrawString(TraQBoxStr(strBox), Lbl3Font, Gray64Gray, CInt(Tra93ZeroRect.X + Tra93BoxRect(strBox).X + CInt(Tra93BoxRect(strBox).Width / 2 - MojiSizeSF.Width / 2)), CInt(Tra93BoxRect(strBox).Y))
                             Else '不正解なら
-                                buf.DrawString(TraQBoxStr(strBox), Lbl3Font, KojisumitonBrush, CInt(Tra93ZeroRect.X + Tra93BoxRect(strBox).X + CInt(Tra93BoxRect(strBox).Width / 2 - MojiSizeSF.Width / 2)), CInt(Tra93BoxRect(strBox).Y))
+                                buf.DrawString(TraQBoxStr(strBox), Lbl3Font, RedBrush, CInt(Tra93ZeroRect.X + Tra93BoxRect(strBox).X + CInt(Tra93BoxRect(strBox).Width / 2 - MojiSizeSF.Width / 2)), CInt(Tra93BoxRect(strBox).Y))
                                 buf.DrawLine(Pen5Red, CInt(Tra93ZeroRect.X + Tra93BoxRect(strBox).X), CInt(Tra93BoxRect(strBox).Y + Tra93BoxRect(strBox).Height), CInt(Tra93ZeroRect.X + Tra93BoxRect(strBox).X + Tra93BoxRect(strBox).Width), CInt(Tra93BoxRect(strBox).Y + Tra93BoxRect(strBox).Height))
 
                             End If
@@ -249,10 +249,10 @@ Partial Public Class cntTraning
         Gray146Gray.Dispose()
         LightGrayGreenBrush.Dispose()
         SteelBlueBrush.Dispose()
-        BTUPennkku.Dispose()
-        BIUddrame.Dispose()
-        HakaironeBrush.Dispose()
-        KojisumitonBrush.Dispose()
+        PinkBrush.Dispose()
+        CyanBrush.Dispose()
+        OrangeBrush.Dispose()
+        RedBrush.Dispose()
 
         Pen1kuro.Dispose()
         White05White.Dispose()

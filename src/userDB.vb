@@ -1111,8 +1111,8 @@ failure:
         Dim command As SQLiteCommand
         Dim drs As SQLiteDataReader
         sql = "SELECT COUNT(*) FROM user"
-        Dim hushu As String = " WHERE userNo=" & userNo
-        sql = sql & hushu
+        Dim where As String = " WHERE userNo=" & userNo
+        sql = sql & where
         command = New SQLiteCommand
         command = conn.CreateCommand
         command.CommandText = sql
@@ -1131,7 +1131,7 @@ failure:
             sql = sql & ", age=" & sUser.age
             sql = sql & ",guid=@guid"
 
-            sql = sql & hushu
+            sql = sql & where
         Else
             ' Change Value
             sql = "INSERT INTO user(userNo,version,name,bgm,se,startTra,endTra,myFolderOrder,nickname,address,age,guid) VALUES("
@@ -1306,27 +1306,27 @@ failure:
         ' 既に該当データがあるかチェック
         Dim sql As String
         sql = "SELECT COUNT(*) FROM myfolder"
-        Dim hushu As String = " WHERE userNo=" & userNo & " AND studyItemGroup=" & studyItemGroup
-        hushu = hushu & " AND studyItemDetail=" & studyItemDetail
+        Dim where As String = " WHERE userNo=" & userNo & " AND studyItemGroup=" & studyItemGroup
+        where = where & " AND studyItemDetail=" & studyItemDetail
         ' A negative partNo, subPartNo or itemNo leaves that filter out of the check and is stored
         ' as 0. studyItemGroup, studyItemDetail and no always match exactly.
         If Not partNo < 0 Then
-            hushu = hushu & " AND partNo=" & partNo
+            where = where & " AND partNo=" & partNo
         Else
             partNo = 0
         End If
         If Not subPartNo < 0 Then
-            hushu = hushu & " AND subPartNo=" & subPartNo
+            where = where & " AND subPartNo=" & subPartNo
         Else
             subPartNo = 0
         End If
         If Not itemNo < 0 Then
-            hushu = hushu & " AND itemNo=" & itemNo
+            where = where & " AND itemNo=" & itemNo
         Else
             itemNo = 0
         End If
-        hushu = hushu & " AND no=" & no
-        sql = sql & hushu
+        where = where & " AND no=" & no
+        sql = sql & where
 
         ret = 1
 
@@ -1639,25 +1639,25 @@ failure:
         Dim sql As String
         Dim command As SQLiteCommand
         sql = "SELECT COUNT(*) FROM answered"
-        Dim hushu As String = " WHERE userNo=" & userNo & " AND studyItemGroup=" & studyItemGroup
-        hushu = hushu & " AND studyItemDetail=" & studyItemDetail
+        Dim where As String = " WHERE userNo=" & userNo & " AND studyItemGroup=" & studyItemGroup
+        where = where & " AND studyItemDetail=" & studyItemDetail
         If Not partNo < 0 Then
-            hushu = hushu & " AND partNo=" & partNo
+            where = where & " AND partNo=" & partNo
         Else
             partNo = 0
         End If
         If Not subPartNo < 0 Then
-            hushu = hushu & " AND subPartNo=" & subPartNo
+            where = where & " AND subPartNo=" & subPartNo
         Else
             subPartNo = 0
         End If
         If Not itemNo < 0 Then
-            hushu = hushu & " AND itemNo=" & itemNo
+            where = where & " AND itemNo=" & itemNo
         Else
             itemNo = 0
         End If
-        hushu = hushu & " AND no=" & no
-        sql = sql & hushu
+        where = where & " AND no=" & no
+        sql = sql & where
 
         Dim drs As SQLiteDataReader
         command = New SQLiteCommand
@@ -1666,7 +1666,7 @@ failure:
         drs = command.ExecuteReader()
         If drs.Read AndAlso drs(0) > 0 Then
             sql = "UPDATE answered SET status=" & status
-            sql = sql & hushu
+            sql = sql & where
         Else
             ' Insert Value
             sql = "INSERT INTO answered(userNo,studyItemGroup,studyItemDetail,partNo,subPartNo,itemNo,no,status)"
@@ -1889,8 +1889,8 @@ failure:
         Dim sql As String
         Dim command As SQLiteCommand
         sql = "SELECT COUNT(*) FROM studyday"
-        Dim hushu As String = GetStudyDayWhere(studyItemGroup, studyItemDetail, partNo, subPartNo, itemNo)
-        sql = sql & hushu
+        Dim where As String = GetStudyDayWhere(studyItemGroup, studyItemDetail, partNo, subPartNo, itemNo)
+        sql = sql & where
 
         Dim drs As SQLiteDataReader
         command = New SQLiteCommand
@@ -1899,7 +1899,7 @@ failure:
         drs = command.ExecuteReader()
         If drs.Read AndAlso drs(0) > 0 Then
             sql = "UPDATE studyday SET studyDate=""" & studyDate.ToString("yyyy-MM-dd HH:mm:ss") & """"
-            sql = sql & hushu
+            sql = sql & where
         Else
             ' Insert Value
             sql = "INSERT INTO studyday(userNo,studyItemGroup,studyItemDetail,partNo,subPartNo,itemNo,studyDate)"
@@ -1994,8 +1994,8 @@ failure:
         Dim command As SQLiteCommand
 
         sql = "SELECT COUNT(*) FROM studyday"
-        Dim hushu As String = GetStudyDayWhere(studyItemGroup, studyItemDetail, partNo, subPartNo, itemNo)
-        sql = sql & hushu
+        Dim where As String = GetStudyDayWhere(studyItemGroup, studyItemDetail, partNo, subPartNo, itemNo)
+        sql = sql & where
 
         ' This read finishes before the count query below opens its reader.
         flags = flags Or GetStudyDayFlag(studyItemGroup, studyItemDetail, partNo, subPartNo, itemNo)
@@ -2007,7 +2007,7 @@ failure:
         drs = command.ExecuteReader()
         If drs.Read AndAlso drs(0) > 0 Then
             sql = "UPDATE studyday SET flags=" & flags
-            sql = sql & hushu
+            sql = sql & where
         Else
             ' Insert Value
             sql = "INSERT INTO studyday(userNo,studyItemGroup,studyItemDetail,partNo,subPartNo,itemNo,flags)"
@@ -2146,8 +2146,8 @@ failure:
         Dim sql As String
         Dim command As SQLiteCommand
         sql = "SELECT COUNT(*) FROM stamp"
-        Dim hushu As String = " WHERE userNo=" & userNo & " AND menuItemGroup=" & menuItemGroup
-        sql = sql & hushu
+        Dim where As String = " WHERE userNo=" & userNo & " AND menuItemGroup=" & menuItemGroup
+        sql = sql & where
 
         Dim drs As SQLiteDataReader
         command = New SQLiteCommand
@@ -2156,7 +2156,7 @@ failure:
         drs = command.ExecuteReader()
         If drs.Read AndAlso drs(0) > 0 Then
             sql = "UPDATE stamp SET getDate=""" & getDate.ToString("yyyy-MM-dd HH:mm:ss") & """"
-            sql = sql & hushu
+            sql = sql & where
         Else
             ' Insert Value
             sql = "INSERT INTO stamp(userNo,menuItemGroup,getDate)"
@@ -2187,8 +2187,8 @@ failure:
         Dim command As SQLiteCommand
         Dim drs As SQLiteDataReader
         sql = "SELECT getDate FROM stamp"
-        Dim hushu As String = " WHERE userNo=" & userNo & " AND menuItemGroup=" & menuItemGroup
-        sql = sql & hushu
+        Dim where As String = " WHERE userNo=" & userNo & " AND menuItemGroup=" & menuItemGroup
+        sql = sql & where
 
         Dim ret As DateTime
 
@@ -2282,8 +2282,8 @@ failure:
 
         ' 既に該当データがあるかチェック
         sql = "SELECT COUNT(*) FROM calendar"
-        Dim hushu As String = " WHERE userNo=" & userNo & " AND studyDate=""" & studyDate.ToString("yyyy-MM-dd HH:mm:ss") & """"
-        sql = sql & hushu
+        Dim where As String = " WHERE userNo=" & userNo & " AND studyDate=""" & studyDate.ToString("yyyy-MM-dd HH:mm:ss") & """"
+        sql = sql & where
 
         command = New SQLiteCommand
         command = conn.CreateCommand
