@@ -34,7 +34,7 @@ Public Class frmGuide
     ''' </summary>
     Private SEWavFolderStr As String = ".\kiTR\8SE\" 'SEファイル名
 
-    Private Sub cutVideo_Load(ByVal sender As System.Object, ByVal e As _
+    Private Sub frmGuide_Load(ByVal sender As System.Object, ByVal e As _
                            System.EventArgs) Handles MyBase.Load
         PopupModeSet()
         Me.TopMost = True
@@ -103,12 +103,12 @@ Public Class frmGuide
         graphics1.Dispose()
     End Sub
 
-    Private Sub cutVideo_MouseDown(ByVal sender As System.Object, _
+    Private Sub frmGuide_MouseDown(ByVal sender As System.Object, _
         ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         pos.X = e.X
         pos.Y = e.Y
     End Sub
-    Private Sub cutVideo_MouseMove(ByVal sender As System.Object, _
+    Private Sub frmGuide_MouseMove(ByVal sender As System.Object, _
         ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         pos.X = e.X
         pos.Y = e.Y
@@ -141,7 +141,7 @@ Public Class frmGuide
 
         PopupimagDsp()
     End Sub
-    Private Sub cutVideo_MouseUp(ByVal sender As System.Object, _
+    Private Sub frmGuide_MouseUp(ByVal sender As System.Object, _
         ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         pos.X = e.X
         pos.Y = e.Y
@@ -186,9 +186,9 @@ Public Class frmGuide
                 lstLearn = gUserDB.GetLearn()
                 Select Case TraMode
                     Case "92"               '音声比較
-                        lstLearn.popupGuide(0) = CBool(GuidChkSW)
+                        lstLearn.popupGuide(0) = GuidChkSW
                     Case "A2", "B2"         '聞き取り・聴き比べ
-                        lstLearn.popupGuide(1) = CBool(GuidChkSW)
+                        lstLearn.popupGuide(1) = GuidChkSW
                     Case Else
                 End Select
                 gUserDB.SetLearn(lstLearn)
@@ -199,7 +199,7 @@ Public Class frmGuide
     End Sub
 
 
-    Private Sub cntTraning_MouseWheel( _
+    Private Sub frmGuide_MouseWheel( _
         ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
         Handles Me.MouseWheel
         '現在値の100分率を求める
@@ -212,7 +212,7 @@ Public Class frmGuide
             End If
         End If
     End Sub
-    Private Sub cntTraning_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmGuide_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' All drawing goes through PopupimagDsp, so any repaint redraws the full image.
         PopupimagDsp()
     End Sub
