@@ -73,7 +73,7 @@ Public Class cmnText
                     If rect.Width + (nDrawPosX - 0) > width AndAlso Not _
                         (s = "." OrElse s = "," OrElse s = "?" OrElse s = "!") Then
                         If nDrawPosX > ret.Width Then
-                            ret.Width = CType(nDrawPosX, Single)
+                            ret.Width = nDrawPosX
                         End If
 
                         ' Each line counts a full font height, while lines are spaced Height - 1
@@ -106,7 +106,7 @@ Public Class cmnText
         Next
 
         If nDrawPosX > ret.Width Then
-            ret.Width = CType(nDrawPosX, Single)
+            ret.Width = nDrawPosX
         End If
         ' Empty text still gives one line: width 0 and height Font.Height.
         ret.Height = ret.Height + textFont.Height

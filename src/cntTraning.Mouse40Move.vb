@@ -330,8 +330,7 @@ Partial Public Class cntTraning
                         ' The knob centre's offset is scaled by the duration over the bar width. A 300 px
                         ' bar and a 60 s clip give 5 px per second, so a knob 150 px into the bar
                         ' gives 30 seconds.
-                        Dim plogsec As Integer = CInt(plogByou * AxWindowsMediaPlayer1.currentMedia.duration / TraVideoPlogRect.Width)
-                        TraPlogValue = plogsec
+                        TraPlogValue = CInt(plogByou * AxWindowsMediaPlayer1.currentMedia.duration / TraVideoPlogRect.Width)
                     End If
 
                     Me.Invalidate()

@@ -76,7 +76,7 @@ Partial Public Class cntTraning
         Dim myG1 As Graphics
         ' Everything is drawn onto an off-screen bitmap the size of the control. It is then copied
         ' to the screen in one call, so the screen only gets the finished image.
-        myG1 = Graphics.FromImage(CType(bmp, Image))
+        myG1 = Graphics.FromImage(bmp)
         myG1.DrawImage(BakpicBmp, 0, 0, Me.Width, Me.Height)
         '↓必要
         Dim sf3 As New StringFormat

@@ -208,9 +208,8 @@ Partial Public Class cntTraning
         Tra37seisekiRect.Width = Tra37seisekiBmp.Width          '横幅
         Tra37seisekiRect.Height = Tra37seisekiBmp.Height         '高さ
 
-        Dim UserO As Object = gUserDB.GetUser()
         ' The cast throws if the returned object is not a structUser.
-        Dim user As userDB.structUser = CType(UserO, userDB.structUser)
+        Dim user As userDB.structUser = CType(gUserDB.GetUser(), userDB.structUser)
         TraUserNameStr = user.name
 
         Me.Invalidate()

@@ -35,7 +35,7 @@ Partial Public Class cntTraning
             ' GetAnswered returns 2 for a correct answer and 1 for a wrong one; anything else
             ' leaves the row blank as unanswered. The lookup key is the record NO that DBA3set
             ' stored in slot (a, 13, 4), so it follows the shuffled order.
-            Select Case CInt(gUserDB.GetAnswered(4, 0, -1, -1, CInt(TraMaruNoInt), CInt(TraDB2str(a, 13, 4))))
+            Select Case CInt(gUserDB.GetAnswered(4, 0, -1, -1, TraMaruNoInt, CInt(TraDB2str(a, 13, 4))))
                 Case 2
                     TraSeiHiBox(a) = "○"
                 Case 1
