@@ -513,7 +513,7 @@ Module Module1
             ' less gives -10000, which is used for muting.
             db = CInt(3000 * volume / 100 + -3000)
         Else
-            db = -10000
+            db = pzSound.cVolumeMin
         End If
         gPzSound.SetVolume(soundBuf, db)
     End Sub

@@ -146,7 +146,7 @@ Public Class main
         hMain.Text = hMain.Text & "（体験版）"
 
         ' サウンドオブジェクトの生成
-        gPzSound.Create(Me.Handle, &H5)
+        gPzSound.Create(Me.Handle, SoundBuffer.MaxNum)
 
         ' オブジェクトの生成
         gWMP = New AxWMPLib.AxWindowsMediaPlayer
