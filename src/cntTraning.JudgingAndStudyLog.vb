@@ -69,6 +69,16 @@ Partial Public Class cntTraning
         End Select
     End Sub
 
+    ''' <summary>
+    ''' The clip time, in whole seconds, that the seek knob's centre stands for: the reverse of
+    ''' Timer1_Tick's placing of the knob. The centre's offset on the bar is scaled by the duration
+    ''' over the bar's width, so a 300-pixel bar and 200 seconds give 67 for an offset of 100.
+    ''' </summary>
+    Private Function KnobSeconds() As Integer
+        Dim offset As Integer = TraVideoPlogBtnRect.X + TraVideoPlogBtnRect.Width / 2 - TraVideoPlogRect.X
+        Return CInt(offset * AxWindowsMediaPlayer1.currentMedia.duration / TraVideoPlogRect.Width)
+    End Function
+
     Private Sub CompreteHantei30()
         If TraKisoHantei(userDB.VowelBlock.BasicVowel, 5, userDB.MenuItemGroup.KisoVowel) Then
             TraMode = "37"

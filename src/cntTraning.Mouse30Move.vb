@@ -274,15 +274,9 @@ Partial Public Class cntTraning
                     End If
 
                     ' A duration of zero means no length is known, so the position is left
-                    ' unchanged. The knob centre's offset is scaled by the duration over the bar
-                    ' width. A bar 300 wide and 60 seconds of media give 20 seconds for a knob
-                    ' centre 100 pixels in.
+                    ' unchanged.
                     If AxWindowsMediaPlayer1.currentMedia.duration > 0 Then
-                        Dim plgtmp As Integer
-                        plgtmp = TraVideoPlogBtnRect.X + (TraVideoPlogBtnRect.Width / 2) - TraVideoPlogRect.X
-
-                        TraPlogValue = CInt(plgtmp * AxWindowsMediaPlayer1.currentMedia.duration / TraVideoPlogRect.Width)
-
+                        TraPlogValue = KnobSeconds()
                     End If
 
                     Me.Invalidate()

@@ -326,11 +326,7 @@ Partial Public Class cntTraning
                     ' The seconds value changes only when the media reports a positive duration.
                     ' Otherwise the knob still moves but TraPlogValue keeps its last value.
                     If AxWindowsMediaPlayer1.currentMedia.duration > 0 Then
-                        Dim plogByou As Integer = TraVideoPlogBtnRect.X + (TraVideoPlogBtnRect.Width / 2) - TraVideoPlogRect.X
-                        ' The knob centre's offset is scaled by the duration over the bar width. A 300 px
-                        ' bar and a 60 s clip give 5 px per second, so a knob 150 px into the bar
-                        ' gives 30 seconds.
-                        TraPlogValue = CInt(plogByou * AxWindowsMediaPlayer1.currentMedia.duration / TraVideoPlogRect.Width)
+                        TraPlogValue = KnobSeconds()
                     End If
 
                     Me.Invalidate()

@@ -22,7 +22,6 @@ Partial Public Class cntTraning
     '　戻り値:	なし
     '--------------------------------------------------------------------------------
     Private Sub inSwichTra70_MouseMove()
-        Dim int_2 As Integer
         Dim int_1 As Double
         Dim ii As Integer
         Select Case Me.TraMode
@@ -180,10 +179,7 @@ Partial Public Class cntTraning
                     End If
                     'プログレス値を取得
                     If (AxWindowsMediaPlayer1.currentMedia.duration > 0) Then
-                        int_2 = Me.TraVideoPlogBtnRect.X + Me.TraVideoPlogBtnRect.Width / 2 - Me.TraVideoPlogRect.X
-                        ' The knob centre's offset is scaled by the duration over the bar width. For
-                        ' example, a 300-pixel bar and 200 seconds give 67 for an offset of 100.
-                        Me.TraPlogValue = CInt(int_2 * AxWindowsMediaPlayer1.currentMedia.duration / TraVideoPlogRect.Width)
+                        Me.TraPlogValue = KnobSeconds()
                     End If
                     Call Me.Invalidate()
 
