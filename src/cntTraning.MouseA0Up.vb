@@ -987,7 +987,7 @@ Partial Public Class cntTraning
                         TraMode = "A6"
                         Call ModeSetA6()
                         Exit Sub
-                    ElseIf gy >= Tra95subRect(1, 1).Y And gy <= Tra95subRect(1, 2).Y + Tra95subRect(1, 2).Height Then
+                    ElseIf gy >= Tra95subRect(1, 1).Y And gy <= Tra95subRect(1, 1).Y + Tra95subRect(1, 1).Height Then
                         PlaySound(SEWavFolderStr & "1click1.wav", SoundBuffer.Se1)
                         TraMaruNoInt = 5
                         TraMode = "A6"

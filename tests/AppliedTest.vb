@@ -73,6 +73,12 @@ Public Class AppliedTest
         Assert.That(tra.TraMode, [Is].EqualTo("A2"))
         ClickIn(tra, "Tra32StartMRect")                       ' the guide shows again
         Dim guide As frmGuide = OpenGuide()
+        Pump(200)
+        Dim menu As Rectangle = guide.RectangleToScreen(GetField(guide, "TraGuidMenuRect"))
+        Using shot As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(shot)
+            g.CopyFromScreen(menu.X + 4, menu.Y + 4, 0, 0, shot.Size)    ' the guide draws to the screen
+            Assert.That(shot.GetPixel(0, 0).ToArgb(), [Is].EqualTo(GetField(guide, "TraGuidMenuBmp").GetPixel(4, 4).ToArgb()), "the guide's menu is drawn")
+        End Using
         guide.Select()                                        ' as a click does: the main form's active control is the guide
         ClickIn(guide, "TraStartRect")
         WaitMode(tra, "A3")
@@ -107,6 +113,13 @@ Public Class AppliedTest
         Assert.That({saved.studyItemGroup, saved.itemNo, saved.no}, [Is].EqualTo({4, 1, 2}))
         ClickAt(tra, line.X + line.Width \ 2, line.Y + line.Height \ 2)
         Assert.That(tra.AxWindowsMediaPlayer1.URL, [Is].EqualTo(GetField(tra, "TraDB2str")(1, 0, 0)))
+
+        WaitFor(Function() CInt(GetField(tra, "TraDspWait")) = 0)   ' clicks count again once this wait has run out
+        ClickIn(tra, "Tra35NextTryRect")                      ' back to A5, whose cells run row by row
+        WaitMode(tra, "A5")
+        ClickIn(tra, "Tra95subRect", 1, 2)
+        WaitMode(tra, "A6")
+        Assert.That(GetField(tra, "TraMaruNoInt"), [Is].EqualTo(8))
     End Sub
 
     <Test>
