@@ -87,6 +87,7 @@ Public Class frmGuide
         ' The background is stretched to the whole form, so a different-sized resource still fills
         ' it.
         g.DrawImage(BakpicBmp, 0, 0, Me.Width, Me.Height)       '背景
+        g.DrawImage(TraGuidMenuBmp, TraGuidMenuRect)
         If StartDspSW = False Then
             g.DrawImage(TraStartBmp, TraStartRect)
         End If
