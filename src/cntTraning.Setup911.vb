@@ -62,9 +62,9 @@ Partial Public Class cntTraning
         ' Values of TraCategoryInt other than 1 or 2 keep the default images set above.
         Select Case TraCategoryInt
             Case 1
-                Tra31ListBmp(1) = My.Resources._9_1_list_1_def    'まる学習
+                Tra31ListBmp(1) = My.Resources._9_1_list_1_ent    'まる学習
             Case 2
-                Tra31ListBmp(2) = My.Resources._9_1_list_2_def    'さんま学習
+                Tra31ListBmp(2) = My.Resources._9_1_list_2_ent    'さんま学習
         End Select
 
         '---Tra31ListRect設定

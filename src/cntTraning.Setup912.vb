@@ -55,10 +55,10 @@ Partial Public Class cntTraning
 			
 			
 			Case 1
-				Tra31ListBmp(1) = My.Resources._9_1_list_1_def
+				Tra31ListBmp(1) = My.Resources._9_1_list_1_ent
 				
 			Case 2
-				Tra31ListBmp(2) = My.Resources._9_1_list_2_def
+				Tra31ListBmp(2) = My.Resources._9_1_list_2_ent
 		End Select
 		
 		Dim targetStudyContents As userDBUtil.StudyContents
