@@ -248,8 +248,7 @@ Public Class ucImageButton
 
     ''' <summary>
     ''' A pressed button keeps mouse capture, so moves outside the control arrive here with
-    ''' out-of-range coordinates. Dragging inside while pressed replaces the on image with the
-    ''' mouseOver image.
+    ''' out-of-range coordinates. Dragging inside while pressed keeps the on image.
     ''' </summary>
     Private Sub ucImageButton_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseMove
         ' 無効の場合
@@ -265,7 +264,7 @@ Public Class ucImageButton
                 ' The MouseOver bit is set only when mouseOverImage exists, and cleared only when
                 ' offImage exists.
                 _status = _status Or bitStatus.MouseOver
-                If _imgStatus <> tagImgStatus.stMouseOver Then
+                If _imgStatus <> tagImgStatus.stMouseOver And (_status And bitStatus.Down) = 0 Then
                     Me.BackgroundImage = _mouseOverImage
                     _imgStatus = tagImgStatus.stMouseOver ' MouseOver
                     bParentBGDraw = True
